@@ -1,0 +1,56 @@
+Partial Class frmInvoice
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents grpInvoiceDetails As System.Windows.Forms.GroupBox
+    Friend WithEvents lblInvoiceValue As System.Windows.Forms.Label
+    Friend WithEvents txtInvoiceVersion As System.Windows.Forms.TextBox
+    Friend WithEvents txtInvoiceID As System.Windows.Forms.TextBox
+    Friend WithEvents dtpInvoiceDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents txtInvoiceValue As System.Windows.Forms.TextBox
+    Friend WithEvents lstInvoiceDetails As System.Windows.Forms.ListView
+    Friend WithEvents tlbInvoice As System.Windows.Forms.ToolBar
+    Friend WithEvents staInvoice As System.Windows.Forms.StatusBar
+    Friend WithEvents lblRecordNumber As System.Windows.Forms.Label
+    Friend WithEvents mnuEasySearch As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuAdvancedSearch As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFindRecord As System.Windows.Forms.MenuItem
+    Friend WithEvents lblInvDueDate As System.Windows.Forms.Label
+    Friend WithEvents dtpInvDueDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents cboInvoicePaid As System.Windows.Forms.ComboBox
+    Friend WithEvents lblInvoicePaid As System.Windows.Forms.Label
+    Friend WithEvents cboContacts As System.Windows.Forms.ComboBox
+    Friend WithEvents lblContacts As System.Windows.Forms.Label
+    Friend WithEvents lblABNACNNo As System.Windows.Forms.Label
+    Friend WithEvents txtABNACNNo As System.Windows.Forms.TextBox
+    Friend WithEvents mnuPrint As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator32 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator31 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuUndo As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuRedo As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator21 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuCut As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuCopy As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPaste As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSelectAll As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuGoTo As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator22 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator23 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator24 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator25 As System.Windows.Forms.MenuItem
+    Friend WithEvents psdInvoice As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents ppdInvoice As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents prnInvoice As System.Windows.Forms.PrintDialog
+    Friend WithEvents mnuPrintSetup As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPrintPreview As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPageSettings As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator121 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPrintAsText As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPrintAsForm As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator14 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuImportExport As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator13 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuImportData As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuExportData As System.Windows.Forms.MenuItem
+    Friend WithEvents chkUseOutlookCal As System.Windows.Forms.CheckBox
+    Friend WithEvents chkRemindUser As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,3 @@
+Partial Public Class frmPersonnel
+	Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmQuote
+    Inherits System.Windows.Forms.Form
+
+End Class
