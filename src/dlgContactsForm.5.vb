@@ -7,7 +7,6 @@ Imports Microsoft.Office.Interop
 Partial Public Class dlgContactsForm
 	Inherits System.Windows.Forms.Form
 
-    Public Property DatabaseConnection As MySqlConnection
 #Region "Form Functions/Process"
 
     Private Sub CheckCountryStateLookup()

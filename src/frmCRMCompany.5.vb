@@ -5,23 +5,6 @@ Imports Microsoft.Office.Interop
 Partial Public Class frmCRMCompany
     Inherits System.Windows.Forms.Form
 
-#Region "Global Module Variable Declarations"
-    ''' <summary>
-    ''' The queries and every child dialog here use this connection, so it must be set before the
-    ''' form is used.
-    ''' </summary>
-    Public Property DatabaseConnection As MySqlConnection
-    ''' <summary>
-    ''' The rows being browsed. CurrentRowPointer and CurrentDataRow refer to Tables(0) of this set.
-    ''' </summary>
-    Public Property CurrentDataSet As DataSet
-    Public Property CurrentDataRow As DataRow
-    Public Property CurrentRowPointer As Integer
-    Public Property LastSQLQuery As String
-    Public Property CurrentUserID As String
-    Public Property CompanyID As String
-    Public Property FormMode As String
-#End Region
 
     Private Sub mnuNavFirst_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNavFirst.Click
 

@@ -8,16 +8,75 @@ Partial Public Class frmCRMIndividual
     ' These values are common to all the main forms in the system.
 
     Public Property DatabaseConnection() As MySqlConnection
+        Get
+            Return cnDBConnection
+        End Get
+        Set(ByVal value As MySqlConnection)
+            cnDBConnection = value
+        End Set
+    End Property
     ''' <summary>
     ''' This is the set that is browsed and counted; table 0 is the one that navigation and Go To
     ''' use.
     ''' </summary>
     Public Property CurrentDataSet() As DataSet
+        Get
+            Return dsCurrentDataSet
+        End Get
+        Set(ByVal value As DataSet)
+            dsCurrentDataSet = value
+        End Set
+    End Property
     Public Property CurrentDataRow() As DataRow
+        Get
+            Return dsCurrentDataRow
+        End Get
+        Set(ByVal value As DataRow)
+            dsCurrentDataRow = value
+        End Set
+    End Property
     Public Property CurrentRowPointer() As Integer
+        Get
+            Return intRowPointer
+        End Get
+        Set(ByVal value As Integer)
+            intRowPointer = value
+        End Set
+    End Property
     Public Property LastSQLQuery() As String
+        Get
+            Return strLastSQLQuery
+        End Get
+        Set(ByVal value As String)
+            strLastSQLQuery = value
+        End Set
+    End Property
+
+    Public Property LastSQLCommand() As String
+        Get
+            Return strLastSQLCommand
+        End Get
+        Set(ByVal value As String)
+            strLastSQLCommand = value
+        End Set
+    End Property
     Public Property CurrentUserID() As String
+        Get
+            Return strCurrentUserID
+        End Get
+        Set(ByVal value As String)
+            strCurrentUserID = value
+        End Set
+    End Property
     Public Property FormMode() As String
+        Get
+            Return strFormMode
+        End Get
+        Set(ByVal value As String)
+            strFormMode = value
+            ChangeFormMode(strFormMode)
+        End Set
+    End Property
 
     Private Sub cmdRemoveDetails_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdRemoveDetails.Click
 

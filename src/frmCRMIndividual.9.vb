@@ -16,11 +16,17 @@ Partial Public Class frmCRMIndividual
 
 #Region " Public Properties "
 
-    Public Property DatabaseConnection() As MySqlConnection
-
-    Public Property FormMode() As String
-
     Public Property HasBeenChanged() As Boolean
+        Get
+            Return blnHasBeenChanged
+        End Get
+        Set(ByVal bValue As Boolean)
+            blnHasBeenChanged = bValue
+            cmdSave.Enabled = bValue
+            tbbSaveRecord.Enabled = bValue
+            mnuSaveRecord.Enabled = bValue
+        End Set
+    End Property
 
 #End Region
 

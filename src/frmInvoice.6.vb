@@ -4,15 +4,6 @@ Option Explicit On
 Partial Public Class frmInvoice
     Inherits System.Windows.Forms.Form
     'Commom variables to be shared by the whole Client object
-    Public DatabaseConnection As MySql.Data.MySqlClient.MySqlConnection
-    Public CurrentDataSet As DataSet
-    Public CurrentDataRow As DataRow
-    Public CurrentRowPointer As Integer
-
-    Public LastSQLCommand As String    'Containing the last SQL command string that is executed on the database.
-    Public LastSQLQuery As String   'Containing the if the last SQL command is a SELECT, the query is stored here to faster requery
-    Public FormMode As String       'Containing the MODE of this form
-    Public HasBeenChanged As Boolean 'Indicating if current record has been altered.
 
     'Form specific variables
 

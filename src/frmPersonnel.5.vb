@@ -7,21 +7,6 @@ Partial Public Class frmPersonnel
 
 #Region "Form specific controls and variables"
 
-    Public DatabaseConnection As MySqlConnection
-    Public CurrentDataSet As DataSet
-    Public CurrentDataRow As DataRow
-    ''' <summary>
-    ''' Zero-based row index into CurrentDataSet.Tables(0); the Go To menu converts the user's
-    ''' one-based number to this.
-    ''' </summary>
-    Public CurrentRowPointer As Integer
-    Public LastSQLQuery As String
-    Public CurrentUserID As String
-    ''' <summary>
-    ''' Holds one of the SBS_FORM_MODE_* values; save, search and the child-record dialogs all
-    ''' branch on it.
-    ''' </summary>
-    Public FormMode As String
 #End Region
 
 #Region "Form specific functions"

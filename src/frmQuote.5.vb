@@ -6,22 +6,6 @@ Partial Public Class frmQuote
 
     'This a customer type, is a physical person or a company
 
-    Property DatabaseConnection As MySqlConnection
-    Property CurrentDataSet As DataSet
-    Property CurrentDataRow As DataRow
-    ''' <summary>
-    ''' Zero-based. The record label shows it plus one, so pointer 0 in a set of 12 rows reads "1
-    ''' out of 12".
-    ''' </summary>
-    Property CurrentRowPointer As Integer
-    Property LastSQLCommand As String
-    Property LastSQLQuery As String
-    ''' <summary>
-    ''' Holds one of the SBS_FORM_MODE_ constants. ChangeFormMode switches the controls on it, and
-    ''' CheckForChanges uses it to choose between insert and update.
-    ''' </summary>
-    Property FormMode As String
-    Property HasBeenChanged As Boolean
 
     '*************************************************
     'Name: ChangeFormMode
