@@ -177,7 +177,7 @@ errorhandler:
                 If FormMode = SBS_FORM_MODE_NEW Then
                     SaveInvoiceData(True)
                 Else
-                    SaveInvoiceData()
+                    SaveInvoiceData(False)
                 End If
             End If
         End If
@@ -395,7 +395,7 @@ errorhandler:
         End If
 
         ' Display the selected record(s) only or all the records
-        If (Not Trim(InvoiceID) = "" And Not Trim(InvoiceVer = "")) Then
+        If (Not Trim(InvoiceID) = "" And Not Trim(InvoiceVer) = "") Then
             ' Both values are escaped and quoted before going into the filter text.
             CurrentDataSet = LoadMySQLTableIntoDataSet(SBS_INVOICE_TABLE_NAME, DatabaseConnection, "INVOICE_ID = '" & MySqlHelper.EscapeString(InvoiceID) & "' AND INVOICE_VERSION = '" & MySqlHelper.EscapeString(InvoiceVer) & "' ", "", intNumberRecords, LastSQLQuery)
             LastSQLCommand = LastSQLQuery

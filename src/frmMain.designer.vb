@@ -25,6 +25,8 @@ Partial Class frmMain
 	Friend WithEvents staMain As System.Windows.Forms.StatusBar
 	Friend WithEvents mnuModules As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuCRMModule As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuCompany As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuCustomer As System.Windows.Forms.MenuItem
 	Friend WithEvents tmrMain As System.Windows.Forms.Timer
 	Friend WithEvents pnlDate As System.Windows.Forms.StatusBarPanel
 	Friend WithEvents pnlTime As System.Windows.Forms.StatusBarPanel
@@ -60,6 +62,8 @@ Partial Class frmMain
         Me.mnuExit = New System.Windows.Forms.MenuItem
         Me.mnuModules = New System.Windows.Forms.MenuItem
         Me.mnuCRMModule = New System.Windows.Forms.MenuItem
+        Me.mnuCompany = New System.Windows.Forms.MenuItem
+        Me.mnuCustomer = New System.Windows.Forms.MenuItem
         Me.mnuProducts = New System.Windows.Forms.MenuItem
         Me.mnuPOS = New System.Windows.Forms.MenuItem
         Me.mnuQuotation = New System.Windows.Forms.MenuItem
@@ -113,7 +117,18 @@ Partial Class frmMain
         'mnuCRMModule
         '
         Me.mnuCRMModule.Index = 0
+        Me.mnuCRMModule.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuCompany, Me.mnuCustomer})
         Me.mnuCRMModule.Text = "&CRM Module"
+        '
+        'mnuCompany
+        '
+        Me.mnuCompany.Index = 0
+        Me.mnuCompany.Text = "&Company"
+        '
+        'mnuCustomer
+        '
+        Me.mnuCustomer.Index = 1
+        Me.mnuCustomer.Text = "&Individual"
         '
         'mnuProducts
         '

@@ -61,7 +61,7 @@ Public Class frmMain
         End If
     End Sub
 
-    Private Sub mnuCompany_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mnuCompany_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuCompany.Click
         ' Open company module
         On Error GoTo ErrorHandler
         Dim frmCRMComp As New frmCRMCompany
@@ -172,7 +172,7 @@ ErrorHandler:
         SBSErrorHandling("frmMain.vb", "mnuPreferences_Click", Err.Number, Err.Source, Err.Description, "", "")
     End Sub
 
-    Private Sub mnuCustomer_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mnuCustomer_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuCustomer.Click
         On Error GoTo ErrorHandler
         Dim frmCRMCust As New frmCRMIndividual
         frmCRMCust.DatabaseConnection = cnDBConnection

@@ -9,19 +9,19 @@ Imports System.IO
 Imports System.IO.IsolatedStorage
 Partial Module modSBS
 
-    Public SBS_INI_XML_FILENAME As Object
+    Public Const SBS_INI_XML_FILENAME As String = "SBSSettings.xml"
     ''' <summary>
     ''' Appended straight after a root path whose trailing backslash was dropped, with no separator
     ''' added, so this value must supply its own leading separator.
     ''' </summary>
-    Public SBS_FOLDER_DOCUMENTS As Object
-    Public SBS_FOLDER_NAME_CARD_IMG As Object
+    Public Const SBS_FOLDER_DOCUMENTS As String = "\Documents"
+    Public Const SBS_FOLDER_NAME_CARD_IMG As String = "\NameCards"
 
     ''' <summary>
     ''' Written into the SYSTEM_EVENTS filter as is, without CleanUpSQLForMySQL, so its value must
     ''' not contain a quote.
     ''' </summary>
-    Public SBS_EVENT_PRODUCT_LOW_STOCK As Object
+    Public Const SBS_EVENT_PRODUCT_LOW_STOCK As String = "PRODUCT_LOW_STOCK"
 
     ''' <summary>
     ''' Overwrites every editable column of the DOCUMENTS row named by txtDocID, including the owner

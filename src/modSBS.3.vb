@@ -11,14 +11,14 @@ Partial Module modSBS
 	'modSBS module contains much of the project specific business
 	'logic and guidlines. The main program modules are called from here
 	
-	Public SBS_MODULE_QUOTE As Object
-	Public SBS_QUOTE_STATUS_CURRENT As Object
-	Public SBS_QUOTE_STATUS_OBSOLETE As Object
+	Public Const SBS_MODULE_QUOTE As String = "QUOTE"
+	Public Const SBS_QUOTE_STATUS_CURRENT As String = "CURRENT"
+	Public Const SBS_QUOTE_STATUS_OBSOLETE As String = "OBSOLETE"
 	''' <summary>
 	''' Must be a line number that real quote or invoice lines never use, because line swaps park a
 	''' row on it.
 	''' </summary>
-	Public SBS_TEMP_SWAP_ROW_NUMBER As Object
+	Public Const SBS_TEMP_SWAP_ROW_NUMBER As Integer = 0
 	
 	' Quote and Invoice *****************************************************
 	

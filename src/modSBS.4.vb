@@ -3,10 +3,10 @@ Imports MySql.Data.MySqlClient
 
 Partial Module modSBS
 
-    Public SBS_INVOICE_STATUS_CURRENT
-    Public SBS_INVOICE_STATUS_OBSOLETE
+    Public Const SBS_INVOICE_STATUS_CURRENT As String = "CURRENT"
+    Public Const SBS_INVOICE_STATUS_OBSOLETE As String = "OBSOLETE"
 
-    Public SBS_MAX_DETAIL_ROW_LIMIT
+    Public Const SBS_MAX_DETAIL_ROW_LIMIT As Integer = 999
 
     Public Function MoveQuoteInvoiceDetailOneDown(ByVal intLineNo As Integer, ByVal strQuoteInvoiceID As String, ByVal intQuoteInvoiceVersion As Integer, ByVal strModuleID As String, ByVal cnDBConnection As MySqlConnection) As Boolean
 

@@ -9,15 +9,15 @@ Partial Module modSBS
     '-------------------------------------------------------------------------------------------------------------------
     '#### Generic Function and Sub can be used by all modules in this system
     '-------------------------------------------------------------------------------------------------------------------
-    Public SBS_ID_DIGITS_LIMIT
+    Public Const SBS_ID_DIGITS_LIMIT As String = "6"
     ''' <summary>
     ''' These are declared without a type and so hold Object values. They are assigned outside this
     ''' file, and the comparisons in BuildEasySearchWhereSQL are late-bound.
     ''' </summary>
-    Public SBS_EASY_SEARCH_STRING_FIELD
-    Public SBS_EASY_SEARCH_DATE_FIELD
-    Public SBS_EASY_SEARCH_NUMERIC_FIELD
-    Public SBS_FOLDER_PRODUCT_IMG
+    Public Const SBS_EASY_SEARCH_STRING_FIELD As String = "STRING"
+    Public Const SBS_EASY_SEARCH_DATE_FIELD As String = "DATE"
+    Public Const SBS_EASY_SEARCH_NUMERIC_FIELD As String = "NUMERIC"
+    Public Const SBS_FOLDER_PRODUCT_IMG As String = "\ProductImages"
     
     '-------------------------------------------------------------------------------------------------------------------
     ' Create a new version of invoice by: 1. marking the current version status as OBSOLETE 2. adding a new row in both 

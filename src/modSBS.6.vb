@@ -1,12 +1,12 @@
 Partial Module modSBS
-    Public SBS_ANNUAL_LEAVE
-    Public SBS_SICK_LEAVE
-    Public SBS_PERSONNEL_FULLTIME
-    Public SBS_PERSONNEL_PARTTIME
-    Public SBS_PERSONNEL_CASUAL
-    Public SBS_DEF_LONG_DATE_FORMAT
-    Public SBS_DEF_SHORT_TIME_AMPM_FORMAT
-    Public SBS_ABS_RECORD_TAG_SETTING
+    Public Const SBS_ANNUAL_LEAVE As String = "ANNUAL"
+    Public Const SBS_SICK_LEAVE As String = "SICK"
+    Public Const SBS_PERSONNEL_FULLTIME As String = "FULLTIME"
+    Public Const SBS_PERSONNEL_PARTTIME As String = "PARTTIME"
+    Public Const SBS_PERSONNEL_CASUAL As String = "CASUAL"
+    Public Const SBS_DEF_LONG_DATE_FORMAT As String = "dddd, d MMMM yyyy"
+    Public Const SBS_DEF_SHORT_TIME_AMPM_FORMAT As String = "hh:mm tt"
+    Public Const SBS_ABS_RECORD_TAG_SETTING As String = "SETTING"
 
     Sub PopulateComboBoxWithCustNames(ByVal cboTarget As System.Windows.Forms.ComboBox, _
                                       ByVal cnDBConnection As MySql.Data.MySqlClient.MySqlConnection)

@@ -2,9 +2,9 @@ Imports MySql.Data
 Imports MySql.Data.MySqlClient
 Partial Module modSBS
 
-    Public SBS_MODULE_PRODUCT
-    Public SBS_WORKING_DAYS_IN_A_WEEK
-    Public SBS_ABS_RECORD_TAG_RECORD
+    Public Const SBS_MODULE_PRODUCT As String = "PRODUCT"
+    Public Const SBS_WORKING_DAYS_IN_A_WEEK As Integer = 5
+    Public Const SBS_ABS_RECORD_TAG_RECORD As String = "RECORD"
 
     Public Function DeletePersonnelData(ByRef frmTarget As frmPersonnel) As Boolean
         On Error GoTo ErrorHandler

@@ -7,7 +7,183 @@ Imports MySql.Data.MySqlClient
 
 Partial Module modSBS
 
-    Public SBS_DEF_MYSQL_DATE_FORMAT As Object
+    ' Form modes and the record label
+    Public Const SBS_FORM_MODE_NEW As String = "NEW"
+    Public Const SBS_FORM_MODE_UPDATE As String = "UPDATE"
+    Public Const SBS_FORM_MODE_BROWSE As String = "BROWSE"
+    Public Const SBS_FORM_MODE_SEARCH As String = "SEARCH"
+    Public Const SBS_FORM_RECORD_LABEL_STUB As String = "[Record No : "
+    Public Const SBS_AUTO_ASSIGNED As String = "<Auto Assigned>"
+
+    ' Toolbar button texts (as set in the designers) and lock button image indexes
+    Public Const SBS_NEW_BUTTON_TEXT As String = "NEW"
+    Public Const SBS_SAVE_BUTTON_TEXT As String = "SAVE"
+    Public Const SBS_DELETE_BUTTON_TEXT As String = "DELETE"
+    Public Const SBS_UNLOCK_BUTTON_TEXT As String = "UNLOCK"
+    Public Const SBS_REFRESH_BUTTON_TEXT As String = "REFRESH"
+    Public Const SBS_SEARCH_BUTTON_TEXT As String = "SEARCH"
+    Public Const SBS_CALC_BUTTON_TEXT As String = "CALC"
+    Public Const SBS_RECORD_NAV_FIRST As String = "NAV_FIRST"
+    Public Const SBS_RECORD_NAV_PREVIOUS As String = "NAV_PREVIOUS"
+    Public Const SBS_RECORD_NAV_NEXT As String = "NAV_NEXT"
+    Public Const SBS_RECORD_NAV_LAST As String = "NAV_LAST"
+    Public Const SBS_IMG_INDEX_LOCKED As Integer = 3
+    Public Const SBS_IMG_INDEX_UNLOCK As Integer = 2
+
+    ' Main window list item tags and module switches (1 = available)
+    Public Const SBS_CRM_COMPANY_ICON_TAG As String = "CRM_Company"
+    Public Const SBS_CRM_INDIVIDUAL_ICON_TAG As String = "CRM_Individual"
+    Public Const SBS_PRODUCT_ICON_TAG As String = "Products"
+    Public Const SBS_POINTOFSALE_ICON_TAG As String = "POS"
+    Public Const SBS_QUOTE_ICON_TAG As String = "Quote"
+    Public Const SBS_INVOICE_ICON_TAG As String = "Invoice"
+    Public Const SBS_PERSONNEL_ICON_TAG As String = "Personnel"
+    Public Const SBS_CRM_COMPANY_I As Integer = 1
+    Public Const SBS_CRM_CUSTOMER_I As Integer = 1
+    Public Const SBS_PRODUCT_I As Integer = 1
+    Public Const SBS_QUOTE_I As Integer = 1
+    Public Const SBS_INVOICE_I As Integer = 1
+    Public Const SBS_PERSONNEL_I As Integer = 1
+
+    ' Module IDs (LOOKUP_VALUES.MODULE_NAME, REPORT.LINK_MODULE_NAME, SYSTEM_EVENTS.MODULE_ID)
+    Public Const SBS_MODULE_CRM_COMPANY As String = "CRM_COMPANY"
+    Public Const SBS_MODULE_CRM_COMPANY_CONTACT As String = "CRM_CONTACT"
+    Public Const SBS_MODULE_CRM_COMPANY_OPP_INFO As String = "CRM_OPPORTUNITY"
+    Public Const SBS_MODULE_CRM_CUSTOMER As String = "CRM_CUSTOMER"
+    Public Const SBS_MODULE_INVOICE As String = "INVOICE"
+    Public Const SBS_MODULE_PERSONNEL As String = "PERSONNEL"
+
+    ' Table names
+    Public Const SBS_CRM_COMPANY_TABLE_NAME As String = "CUSTOMER_COMPANY"
+    Public Const SBS_CRM_COMPANY_CONTACT_TABLE_NAME As String = "COMPANY_CONTACTS"
+    Public Const SBS_CRM_COMPANY_OPP_TABLE_NAME As String = "COMPANY_OPPORTUNITY"
+    Public Const SBS_CRM_INDIVIDUAL_TABLE_NAME As String = "CUSTOMER_INDIVIDUAL"
+    Public Const SBS_CRM_HISTORY_TABLE_NAME As String = "HISTORY"
+    Public Const SBS_CRM_DOCUMENTS_TABLE_NAME As String = "DOCUMENTS"
+    Public Const SBS_CRM_XTRA_INFO_TABLE_NAME As String = "EXTRA_INFO"
+    Public Const SBS_PRODUCT_TABLE_NAME As String = "PRODUCT"
+    Public Const SBS_QUOTE_TABLE_NAME As String = "QUOTE"
+    Public Const SBS_QUOTE_ITEM_TABLE_NAME As String = "QUOTE_DETAILS"
+    Public Const SBS_INVOICE_TABLE_NAME As String = "INVOICE"
+    Public Const SBS_INVOICE_ITEM_TABLE_NAME As String = "INVOICE_DETAILS"
+    Public Const SBS_PERSONNEL_TABLE_NAME As String = "PERSONNEL"
+    Public Const SBS_PERSONNEL_NEXTOF_KIN_TABLE_NAME As String = "PERSONNEL_NEXTOF_KIN"
+    Public Const SBS_PERSONNEL_QUALF_TABLE_NAME As String = "PERSONNEL_QUALIFICATION"
+    Public Const SBS_PERSONNEL_ABSENCES_TABLE_NAME As String = "PERSONNEL_ABSENCES"
+    Public Const SBS_SYSTEM_EVENTS_TABLE_NAME As String = "SYSTEM_EVENTS"
+    Public Const SBS_LOOKUP_TABLE_NAME As String = "LOOKUP_VALUES"
+    Public Const SBS_COUNTRIES_TABLE_NAME As String = "COUNTRIES"
+
+    ' Stored codes: customer types, lookup values compared in upper case, system event IDs
+    Public Const SBS_COMPANY_TYPE_COMPANY As String = "COMPANY"
+    Public Const SBS_COMPANY_TYPE_CUSTOMER As String = "CUSTOMER"
+    Public Const SBS_COMPANY_TYPE_SUPPLIER As String = "SUPPLIER"
+    Public Const SBS_INVOICE_NOT_PAID As String = "NO"
+    Public Const SBS_PRODUCT_TYPE_SERVICES As String = "SERVICES"
+    Public Const SBS_EVENT_INVOICE_OVERDUE As String = "INVOICE_OVERDUE"
+
+    ' Display formats
+    Public Const SBS_DEF_MYSQL_DATETIME_FORMAT As String = "yyyy-MM-dd HH:mm:ss"
+    Public Const SBS_DEF_SHORT_DATE_FORMAT As String = "dd/MM/yyyy"
+    Public Const SBS_DEF_LONG_TIME_AMPM_FORMAT As String = "hh:mm:ss tt"
+    Public Const SBS_DEF_MONEY_FORMAT As String = "0.00"
+    Public Const SBS_DEF_NUMERIC_FORMAT As String = "0.00"
+
+    ' Connection and settings defaults
+    Public Const SBS_MYSQL_DEF_SERVER As String = "localhost"
+    Public Const SBS_MYSQL_DEF_PORT As String = "3306"
+    Public Const SBS_MYSQL_DEF_TIMEOUT As String = "15"
+    Public Const SBS_SYSTEM_USERNAME As String = "sbs"
+    Public Const SBS_DEFAULT_DB_PASSWORD As String = "sbs"
+    Public Const SBS_DEFAULT_DB_NAME As String = "sbs"
+    Public Const SBS_DEF_SYSTEM_EVENT_TIMER As String = "5"
+    Public Const SBS_GST_RATE As String = "0.1"
+    Public Const SBS_THIRDPARTYAPP_CALC As String = "CALCULATOR"
+    Public Const SBS_CSV_FILE_EXT As String = "csv"
+
+    ' Individual customer tab page names
+    Public Const SBS_TAB_NAME_CUST_HISTORY As String = "tabCustHistory"
+    Public Const SBS_TAB_NAME_CUST_DOCUMENTS As String = "tabCustDocuments"
+    Public Const SBS_TAB_NAME_CUST_EXTRA_INFO As String = "tabCustExtraInfo"
+
+    ' Personnel: hours in a working day
+    Public Const SBS_HOURS_WORKED_IN_A_DAY As Integer = 8
+
+    ''' <summary>GST as a fraction (0.1 = 10%), set by frmMain from the settings file.</summary>
+    Public sngGSTRate As Single
+
+    Public Const SBS_DEF_MYSQL_DATE_FORMAT As String = "yyyy-MM-dd"
+
+    ''' <summary>
+    ''' Inserts the company on frmTarget as a new CUSTOMER_COMPANY row with an ID from
+    ''' COMPANY_ID_COUNTER, then shows that ID in txtCompanyID and hands it back in strNewID.
+    ''' </summary>
+    Public Function InsertNewCompanyData(ByRef frmTarget As frmCRMCompany, _
+                                         Optional ByRef strNewID As String = "") As Boolean
+
+        On Error GoTo DBErrorHandler
+
+        Dim NewIDNumber As String
+        Dim strSQL As String
+        Dim cmdInsert As MySqlCommand
+
+        NewIDNumber = GetNewUniqeNumber("COMPANY_ID_COUNTER", frmTarget.DatabaseConnection, 0)
+
+        If NewIDNumber = "ERR" Then
+            InsertNewCompanyData = False
+            Exit Function
+        End If
+
+        NewIDNumber = FormatIDNumber(NewIDNumber, "COMPANY_ID_COUNTER", frmTarget.DatabaseConnection)
+
+        strSQL = "INSERT INTO CUSTOMER_COMPANY (COMPANY_ID, COMPANY_NAME, ADDRESS_1, ADDRESS_2, SUBURB, STATE, POSTCODE, COUNTRY," _
+               & " PHONE_NO1, PHONE_NO2, FAX_NO, E_MAIL, WEBPAGE_ADD, JOIN_LOC, REMARKS, GROUPING, CITY, COMPANY_TYPE," _
+               & " ABN_ACN_NUMBER, PAYMENT_TERMS, CREATION_DATE, MODIFIED_TIME, MODIFIED_BY)" _
+               & " VALUES (@COMPANY_ID, @COMPANY_NAME, @ADDRESS_1, @ADDRESS_2, @SUBURB, @STATE, @POSTCODE, @COUNTRY," _
+               & " @PHONE_NO1, @PHONE_NO2, @FAX_NO, @E_MAIL, @WEBPAGE_ADD, @JOIN_LOC, @REMARKS, @GROUPING, @CITY, @COMPANY_TYPE," _
+               & " @ABN_ACN_NUMBER, @PAYMENT_TERMS, NOW(), NOW(), @MODIFIED_BY)"
+
+        cmdInsert = New MySqlCommand(strSQL, frmTarget.DatabaseConnection)
+        With cmdInsert.Parameters
+            .AddWithValue("@COMPANY_ID", NewIDNumber)
+            .AddWithValue("@COMPANY_NAME", frmTarget.txtCompanyName.Text)
+            .AddWithValue("@ADDRESS_1", frmTarget.txtAddress1.Text)
+            .AddWithValue("@ADDRESS_2", frmTarget.txtAddress2.Text)
+            .AddWithValue("@SUBURB", frmTarget.cboSuburb.Text)
+            .AddWithValue("@STATE", frmTarget.cboState.Text)
+            .AddWithValue("@POSTCODE", frmTarget.txtPostCode.Text)
+            .AddWithValue("@COUNTRY", frmTarget.cboCountry.Text)
+            .AddWithValue("@PHONE_NO1", frmTarget.txtPhNumber1.Text)
+            .AddWithValue("@PHONE_NO2", frmTarget.txtPhNumber2.Text)
+            .AddWithValue("@FAX_NO", frmTarget.txtFaxNumber.Text)
+            .AddWithValue("@E_MAIL", frmTarget.txtEMail.Text)
+            .AddWithValue("@WEBPAGE_ADD", frmTarget.txtWebPage.Text)
+            .AddWithValue("@JOIN_LOC", frmTarget.cboRegOffice.Text)
+            .AddWithValue("@REMARKS", frmTarget.txtRemarks.Text)
+            .AddWithValue("@GROUPING", frmTarget.cboGroupTag.Text)
+            .AddWithValue("@CITY", frmTarget.cboCity.Text)
+            .AddWithValue("@COMPANY_TYPE", frmTarget.cboCompanyType.Text)
+            .AddWithValue("@ABN_ACN_NUMBER", frmTarget.txtABNACNNo.Text)
+            .AddWithValue("@PAYMENT_TERMS", CInt(Val(frmTarget.cboPayTerms.Text)))
+            .AddWithValue("@MODIFIED_BY", frmTarget.CurrentUserID)
+        End With
+
+        frmTarget.LastSQLCommand = strSQL
+
+        cmdInsert.ExecuteNonQuery()
+
+        frmTarget.txtCompanyID.Text = NewIDNumber
+        strNewID = NewIDNumber
+
+        InsertNewCompanyData = True
+
+        Exit Function
+
+DBErrorHandler:
+        SBSErrorHandling("modSBS.vb", "InsertNewCompanyData", Err.Number, Err.Source, Err.Description, strSQL, "")
+        InsertNewCompanyData = False
+
+    End Function
 
     Public Function UpdateCompanyData(ByVal frmTarget As frmCRMCompany) As Boolean
 
@@ -548,5 +724,27 @@ DBErrorHandler:
         SBSErrorHandling("modSBS.vb", "InsertDocuments", Err.Number, Err.Source, Err.Description, "", "")
 
     End Function
+
+    ''' <summary>
+    ''' Reports an error caught by an On Error handler: writes module, procedure, number, source,
+    ''' description and SQL to stderr and, in an interactive session without SBS_NO_MSGBOX set,
+    ''' shows them in a message box. It never raises.
+    ''' </summary>
+    Public Sub SBSErrorHandling(ByVal strModule As String, ByVal strProc As String, ByVal lngErrNo As Integer, _
+                                ByVal strErrSource As String, ByVal strErrDesc As String, _
+                                Optional ByVal strSQL As String = "", Optional ByVal strExtra As String = "")
+        Try
+            Dim strMsg As String = "Module: " & strModule & vbCrLf & "Procedure: " & strProc & vbCrLf _
+                                 & "Error " & lngErrNo & " (" & strErrSource & "): " & strErrDesc
+            If strSQL <> "" Then strMsg = strMsg & vbCrLf & "SQL: " & strSQL
+            If strExtra <> "" Then strMsg = strMsg & vbCrLf & strExtra
+
+            Console.Error.WriteLine("[SBS error] " & strMsg)
+            If Environment.UserInteractive And String.IsNullOrEmpty(Environment.GetEnvironmentVariable("SBS_NO_MSGBOX")) Then
+                MsgBox(strMsg, MsgBoxStyle.Critical, "Small Business System - Error")
+            End If
+        Catch
+        End Try
+    End Sub
 
 End Module
