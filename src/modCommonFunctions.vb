@@ -143,13 +143,16 @@ ErrorHandler:
     End Function
 
     ''' <summary>
-    ''' A picture of frm as it is shown, for printing.
+    ''' A picture of frm as it is shown, for printing. It is copied from the screen: under Mono,
+    ''' DrawToBitmap paints only the form's background, none of its controls.
     ''' </summary>
     Public Function GetFormBitmapImage(ByVal frm As Form) As Bitmap
         On Error GoTo ErrorHandler
         Dim bmForm As New Bitmap(frm.Width, frm.Height)
 
-        frm.DrawToBitmap(bmForm, New Rectangle(0, 0, frm.Width, frm.Height))
+        Using grForm As Graphics = Graphics.FromImage(bmForm)
+            grForm.CopyFromScreen(frm.Location, Point.Empty, frm.Size)
+        End Using
         Return bmForm
 ErrorHandler:
         SBSErrorHandling("modCommonFunctions.vb", "GetFormBitmapImage", Err.Number, Err.Source, Err.Description, "", "")

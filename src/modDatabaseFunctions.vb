@@ -156,13 +156,19 @@ ErrorHandler:
     End Function
 
     ''' <summary>
-    ''' A number typed or formatted in the current culture (currency symbol, thousands separators)
-    ''' as a bare SQL literal with "." as decimal point; blank or unreadable text gives "0".
+    ''' A number typed or formatted in the current culture as a bare SQL literal with "." as decimal
+    ''' point. Currency symbols and thousands separators are dropped (all but digits, "-" and the
+    ''' decimal separator); blank or unreadable text gives "0".
     ''' </summary>
     Public Function PrepSngNumStrForDB(ByVal strNum As String, Optional ByVal blnX As Boolean = True) As String
+        Dim strDecimal As String = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+        Dim strClean As String = ""
         Dim decValue As Decimal
 
-        Decimal.TryParse(strNum, Globalization.NumberStyles.Any, Globalization.CultureInfo.CurrentCulture, decValue)
+        For Each chrNum As Char In If(strNum, "")
+            If Char.IsDigit(chrNum) Or chrNum = "-"c Or chrNum = strDecimal Then strClean = strClean & chrNum
+        Next
+        Decimal.TryParse(strClean, Globalization.NumberStyles.Number, Globalization.CultureInfo.CurrentCulture, decValue)
         Return decValue.ToString(Globalization.CultureInfo.InvariantCulture)
     End Function
 

@@ -11,8 +11,7 @@ Partial Module modSBS
     '-------------------------------------------------------------------------------------------------------------------
     Public Const SBS_ID_DIGITS_LIMIT As String = "6"
     ''' <summary>
-    ''' These are declared without a type and so hold Object values. They are assigned outside this
-    ''' file, and the comparisons in BuildEasySearchWhereSQL are late-bound.
+    ''' The second part of the designers' "COLUMN,TYPE" Tags, compared in BuildEasySearchWhereSQL.
     ''' </summary>
     Public Const SBS_EASY_SEARCH_STRING_FIELD As String = "STRING"
     Public Const SBS_EASY_SEARCH_DATE_FIELD As String = "DATE"

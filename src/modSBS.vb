@@ -740,8 +740,8 @@ DBErrorHandler:
             If strExtra <> "" Then strMsg = strMsg & vbCrLf & strExtra
 
             Console.Error.WriteLine("[SBS error] " & strMsg)
-            If Environment.UserInteractive And String.IsNullOrEmpty(Environment.GetEnvironmentVariable("SBS_NO_MSGBOX")) Then
-                MsgBox(strMsg, MsgBoxStyle.Critical, "Small Business System - Error")
+            If String.IsNullOrEmpty(Environment.GetEnvironmentVariable("SBS_NO_MSGBOX")) Then
+                MsgBox(strMsg, MsgBoxStyle.Critical, "Error")
             End If
         Catch
         End Try
