@@ -1,0 +1,29 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Opens the program's own connection to the test database and empties the tables that a test
+''' fills, so each test starts from the schema's empty tables.
+''' </summary>
+Public Module TestSupport
+
+    ''' <summary>Server and port come from the settings file, as frmMain reads them.</summary>
+    Public Function OpenConnection() As MySqlConnection
+        Dim strFile As String = Application.StartupPath & "\" & SBS_INI_XML_FILENAME
+        Dim strServer As String = ReadSettingsInXML("DB Settings", "Server Name", strFile, SBS_MYSQL_DEF_SERVER, False) & _
+            ";Port=" & ReadSettingsInXML("DB Settings", "Port Number", strFile, SBS_MYSQL_DEF_PORT, False)
+        Dim cn As MySqlConnection = Nothing
+        ConnectToMySQLDB(strServer, SBS_SYSTEM_USERNAME, SBS_DEFAULT_DB_PASSWORD, SBS_DEFAULT_DB_NAME, cn, 15)
+        Return cn
+    End Function
+
+    Public Sub EmptyTables(ByVal cn As MySqlConnection, ByVal ParamArray strTables() As String)
+        For Each strTable As String In strTables
+            Call New MySqlCommand("DELETE FROM " & strTable, cn).ExecuteNonQuery()
+        Next
+    End Sub
+
+    Public Function Scalar(ByVal cn As MySqlConnection, ByVal strSQL As String) As Object
+        Return New MySqlCommand(strSQL, cn).ExecuteScalar()
+    End Function
+
+End Module
