@@ -417,6 +417,7 @@ ErrHandler:
         End If
 
         Dim strAddress As String = "mailto:" + txtEMail.Text
+        System.Diagnostics.Process.Start(strAddress)
 
 EventExit:
 

@@ -31,6 +31,14 @@ Public Class dlgExtraInfo
     Dim strXtraInfoID As String
     Dim strCallerModuleID As String
 
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+    End Sub
+
     Private Sub dlgContactXtraInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error GoTo ErrorHandler
 

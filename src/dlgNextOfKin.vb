@@ -269,7 +269,7 @@ ErrorHandler:
         End If
     End Sub
 
-    Private Sub txtMobileNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMobileNo.TextChanged
+    Private Sub txtMobileNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMobileNo.TextChanged, txtWorkNo.TextChanged
         If FormMode = SBS_FORM_MODE_UPDATE Or FormMode = SBS_FORM_MODE_NEW Then
             HasBeenChanged = True
         End If

@@ -248,7 +248,7 @@ ErrorHandler:
         Select Case strColumnType
             Case "System.String"   'its type is string
                 strClauseString = strClauseString & "'" & strValue & "'"
-            Case "System.Decimal"  'its type is decimal
+            Case "System.Decimal", "System.Int32", "System.Int64"  'its type is decimal or integer
                 strClauseString = strClauseString & strValue
             Case "System.Double"   'its type is double
                 strClauseString = strClauseString & strValue

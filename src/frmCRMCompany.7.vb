@@ -248,7 +248,8 @@ UnlockOrLockRecord_Error:
         Dim blnDeleteResult As Boolean
         blnDeleteResult = DeleteCompanyData(Me)
 
-        ' Delete their associated documents in the company contacts' name card and PHOTO folder
+        ' Delete the company's own document folder, then its contacts' document folders
+        blnDeleteResult = DeleteDocumentFolder(SBS_CRM_COMPANY_TABLE_NAME, "COMPANY_ID", txtCompanyID.Text)
         blnDeleteResult = DeleteDocumentFolder(SBS_CRM_COMPANY_CONTACT_TABLE_NAME, "COMPANY_ID", txtCompanyID.Text)
 
         ' blnDeleteResult was reassigned by DeleteDocumentFolder, so only the folder result
@@ -448,7 +449,7 @@ PopulateContactListView_Error:
                 ' Tag holds the CONTACT_ID that PopulateContactListView stored, or an empty string
                 ' if the column was null.
                 strContactID = lstContacts.SelectedItems(intLoopIndex).Tag
-                blnDeleteResult = DeleteDocumentFolder(SBS_CRM_COMPANY_TABLE_NAME, "COMPANY_ID", txtCompanyID.Text, "CONTACT_ID", strContactID)
+                blnDeleteResult = DeleteDocumentFolder(SBS_CRM_COMPANY_CONTACT_TABLE_NAME, "COMPANY_ID", txtCompanyID.Text, "CONTACT_ID", strContactID)
                 blnDeleteResult = DeleteNameCardImage(txtCompanyID.Text, strContactID)
             Next intLoopIndex
 

@@ -753,7 +753,7 @@ ErrorHandler:
         Call SBSErrorHandling("frmCRMIndividual.vb", "mnuPrint_Click", Err.Number, Err.Source, Err.Description, "", "")
     End Sub
 
-    Private Sub pdFrmIndividual_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub pdFrmIndividual_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pdFrmIndividual.PrintPage
 
         On Error GoTo ErrorHandler
 

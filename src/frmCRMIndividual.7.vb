@@ -111,7 +111,7 @@ DisplayFrmCRMIndividError:
         If e.Column = objLvwDocumentSorter.SortColumn Then
             'Toggle the sort order between Ascending and Descending
 
-            If objLvwDocumentSorter.Order = SortOrder.Ascending Then
+            If objLvwDocumentSorter.Order = Windows.Forms.SortOrder.Ascending Then
                 ' Clicking the sorted column again flips the order; image 16 in imlCustomer is the
                 ' down arrow.
                 objLvwDocumentSorter.Order = Windows.Forms.SortOrder.Descending
@@ -173,7 +173,7 @@ DisplayFrmCRMIndividError:
         If e.Column = objLvwHistorySorter.SortColumn Then
             'Toggle the sort order between Ascending and Descending
 
-            If objLvwHistorySorter.Order = SortOrder.Ascending Then
+            If objLvwHistorySorter.Order = Windows.Forms.SortOrder.Ascending Then
                 objLvwHistorySorter.Order = Windows.Forms.SortOrder.Descending
                 'reset the iconimage of this column to descending (i.e. down arrow)
                 objLvwHistorySorter.PutIconToColumnHeader(e.Column, 16, 0)

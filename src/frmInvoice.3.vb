@@ -198,7 +198,7 @@ InvoiceClosingError:
             HasBeenChanged = True
         End If
     End Sub
-    Private Sub txtABNACNNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtABNACNNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtABNACNNo.TextChanged
         If FormMode = SBS_FORM_MODE_UPDATE Or FormMode = SBS_FORM_MODE_NEW Then
             HasBeenChanged = True
         End If

@@ -313,10 +313,10 @@ errorhandler:
         Me.txtRemarks.Text = DBNullToString(drData("REMARKS"))
         Me.txtTimeModified.Text = Format(DBNullToDate(drData("MODIFIED_TIME")), SBS_DEF_SHORT_DATE_FORMAT & "  " & SBS_DEF_LONG_TIME_AMPM_FORMAT)
         Me.cboCustCompName.Text = DBNullToString(drData("CUSTOMER_NAME"))
-        Me.dtpInvoiceDate.Text = CStr(DBNullToDate(drData("INVOICE_DATE")))
+        Me.dtpInvoiceDate.Value = DBNullToDate(drData("INVOICE_DATE"), Date.Today)
         Me.cboReportTemplate.Text = DBNullToString(drData("REPORT_TEMPLATE"))
         Me.cboInvoicePaid.Text = DBNullToString(drData("INVOICE_PAID"))
-        Me.dtpInvDueDate.Text = CStr(DBNullToDate(drData("INVOICE_DUE_DATE")))
+        Me.dtpInvDueDate.Value = DBNullToDate(drData("INVOICE_DUE_DATE"), Date.Today)
         Me.cboContacts.Text = DBNullToString(drData("CONTACT_NAME"))
         ' Any CUST_TYPE other than the customer value, including empty or null, is treated as a
         ' company.

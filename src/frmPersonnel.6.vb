@@ -369,7 +369,7 @@ ErrorHandler:
             objLvwQualificationSorter.RemoveIconFromColumnHeader(x)
         Next
 
-        ' Columns 2, 3 and 4 hold dates and get SortDate. Every other column falls to SortString,
+        ' Columns 2, 3 and 5 hold dates and get SortDate. Every other column falls to SortString,
         ' so a new date column needs its own Case here.
         Select Case e.Column
 
@@ -379,7 +379,7 @@ ErrorHandler:
             Case 3            ' Exp date
                 objLvwQualificationSorter.SortingType = clsListViewColumnSorter.SortType.SortDate
 
-            Case 4               ' Renewal date
+            Case 5               ' Renewal date
                 objLvwQualificationSorter.SortingType = clsListViewColumnSorter.SortType.SortDate
 
             Case Else

@@ -479,7 +479,7 @@ ErrHandler:
 		blnResult = PopulateComboBoxWithLookup(SBS_MODULE_PERSONNEL, cboGroupTag, cnDBConnection)
 		blnResult = PopulateComboBoxWithLookup(SBS_MODULE_PERSONNEL, cboTitle, cnDBConnection)
 		blnResult = PopulateComboBoxWithLookup(SBS_MODULE_PERSONNEL, cboDepartment, cnDBConnection)
-		blnResult = PopulateComboBoxWithLookup(SBS_MODULE_PERSONNEL, cboAbsenceType, cnDBConnection)
+		PopulateAbsenceComboBox()
 		
 		Exit Sub
 		
@@ -524,7 +524,7 @@ ErrHandler:
         blnResult = PopulateComboBoxWithLookup(SBS_MODULE_PERSONNEL, cboGroupTag, cnDBConnection)
 		blnResult = PopulateComboBoxWithLookup(SBS_MODULE_PERSONNEL, cboTitle, cnDBConnection)
 		blnResult = PopulateComboBoxWithLookup(SBS_MODULE_PERSONNEL, cboDepartment, cnDBConnection)
-		blnResult = PopulateComboBoxWithLookup(SBS_MODULE_PERSONNEL, cboAbsenceType, cnDBConnection)
+		PopulateAbsenceComboBox()
 		
 		FormMode = SBS_FORM_MODE_BROWSE
 		

@@ -230,7 +230,8 @@ ErrorHandler:
         End If
         ' Tag holds the image path. An empty path means no image is loaded.
         If Not picProdImage.Tag = "" Then
-            picProdImage.Image = Image.FromFile(DBNullToString(drData("IMAGE_PATH"), False))
+            ' GetFullPath gives the path in the form of the running system (System.Drawing opens it as is).
+            picProdImage.Image = Image.FromFile(System.IO.Path.GetFullPath(DBNullToString(drData("IMAGE_PATH"), False)))
 
             picProdImage.Refresh()
             ' DoEvents lets the picture box repaint before the rest of the screen finishes

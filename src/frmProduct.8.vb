@@ -58,7 +58,7 @@ Partial Public Class frmProduct
             Else
                 ' Tag holds the stored path of the image last saved for this product. It is
                 ' reloaded here because the earlier image object was disposed.
-                picProdImage.Image = System.Drawing.Image.FromFile(picProdImage.Tag)
+                picProdImage.Image = System.Drawing.Image.FromFile(System.IO.Path.GetFullPath(picProdImage.Tag))
                 picProdImage.Refresh()
                 System.Windows.Forms.Application.DoEvents()
             End If

@@ -347,7 +347,7 @@ ErrorHandler:
         txtTimeModified.Text = Format(DBNullToDate(drData.Item("MODIFIED_TIME"), #12:00:00 AM#), SBS_DEF_SHORT_DATE_FORMAT & "  " & SBS_DEF_LONG_TIME_AMPM_FORMAT)
 
         cboCustCompName.Text = DBNullToString(drData.Item("CUSTOMER_NAME"), False)
-        dtpQuoteDate.Text = DBNullToDate(drData.Item("QUOTE_DATE"), #12:00:00 AM#)
+        dtpQuoteDate.Value = DBNullToDate(drData.Item("QUOTE_DATE"), #12:00:00 AM#)
         cboReportTemplate.Text = DBNullToString(drData.Item("REPORT_TEMPLATE"), False)
 
         strCustomerType = DBNullToString(drData.Item("CUST_TYPE"), False)

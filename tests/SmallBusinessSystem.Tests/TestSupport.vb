@@ -6,9 +6,12 @@
 ''' </summary>
 Public Module TestSupport
 
-    ''' <summary>Server and port come from the settings file, as frmMain reads them.</summary>
+    ''' <summary>
+    ''' Server and port come from the settings file, as frmMain reads them; the one beside the test
+    ''' assembly, since the test host's StartupPath is the SDK's folder.
+    ''' </summary>
     Public Function OpenConnection() As MySqlConnection
-        Dim strFile As String = Application.StartupPath & "\" & SBS_INI_XML_FILENAME
+        Dim strFile As String = AppDomain.CurrentDomain.BaseDirectory & "\" & SBS_INI_XML_FILENAME
         Dim strServer As String = ReadSettingsInXML("DB Settings", "Server Name", strFile, SBS_MYSQL_DEF_SERVER, False) & _
             ";Port=" & ReadSettingsInXML("DB Settings", "Port Number", strFile, SBS_MYSQL_DEF_PORT, False)
         Dim cn As MySqlConnection = Nothing
