@@ -647,7 +647,7 @@ PROC_ERR:
             ' Image.FromFile keeps the file open while the image is alive, so the name card file
             ' stays locked while it is shown. If the file is missing or unreadable, the error
             ' jumps to PROC_ERR, and the document, history and extra-info lists are not filled.
-            Me.pctNameCard.Image = System.Drawing.Image.FromFile(DBNullToString(drData("NAMECARD_PATH")))
+            Me.pctNameCard.Image = System.Drawing.Image.FromFile(System.IO.Path.GetFullPath(DBNullToString(drData("NAMECARD_PATH"))))
             'Refresh the picture so that the image isn't hanging on the form
             Me.pctNameCard.Refresh()
             ' DoEvents lets pending paint and input messages run before the three lists are

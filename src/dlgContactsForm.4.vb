@@ -305,7 +305,7 @@ RemoveXtraInfo_Error:
                 pctNameCard.Image.Dispose()
                 pctNameCard.Image = Nothing
             Else
-                pctNameCard.Image = Image.FromFile(pctNameCard.Tag)
+                pctNameCard.Image = Image.FromFile(System.IO.Path.GetFullPath(pctNameCard.Tag))
                 pctNameCard.Refresh()
                 Application.DoEvents()
             End If

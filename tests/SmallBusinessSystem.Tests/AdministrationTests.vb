@@ -26,7 +26,7 @@ Public Class AdministrationTests
             Assert.Equal(0, dlg.lstReportIDs.Items.Count)
             Assert.Equal(2, dlg.cboModule.Items.Count)
 
-            ' New, pick the template, save (SaveReportData's insert), twice.
+            ' New, pick the template, save (SaveReportData's insert and reset), twice.
             For Each strID As String In New String() {"INV_STD", "QUO_STD"}
                 dlg.cmdAddReport.PerformClick()
                 Assert.False(dlg.txtReportID.ReadOnly)
@@ -36,6 +36,7 @@ Public Class AdministrationTests
                 dlg.txtReportPath.Text = TemplateFile(strID & ".rpt")
                 Assert.True(dlg.cmdSave.Enabled)
                 Assert.True(InsertReportData(dlg))
+                dlg.HasBeenChanged = False
             Next
             Assert.Equal(2, ReportCount(cn))
 

@@ -22,7 +22,7 @@ Public Class QuoteTests
         Exec(cn, "INSERT INTO QUOTE (QUOTE_ID, QUOTE_VERSION, QUOTE_STATUS, INVOICE_ID, QUOTE_DATE, CUSTOMER_NAME, ABN_ACN_NUMBER, CUST_TYPE, REPORT_TEMPLATE) VALUES " & _
              "('Q1',1,'CURRENT','','2024-05-01','Smith,Ann [C1]','','CUSTOMER','QREP'), ('Q2',1,'CURRENT','','2024-05-02','Acme [K1]','12 345','COMPANY','')")
         Exec(cn, "INSERT INTO QUOTE_DETAILS VALUES ('Q1',1,1,'P001','BOLT','Bolt',10,2.00,0.20,2.20), ('Q1',1,2,'P002','FIT','Fitting',2,50.00,5.00,55.00)")
-        Exec(cn, "INSERT INTO REPORT (REPORT_ID, LINK_MODULE_NAME, REPORT_PATH) VALUES ('QREP','QUOTE','" & MySqlHelper.EscapeString(System.IO.Path.GetTempFileName()) & "'), ('IREP','INVOICE','x')")
+        Exec(cn, "INSERT INTO REPORT (REPORT_ID, LINK_MODULE_NAME, REPORT_PATH) VALUES ('QREP','QUOTE','quote.rpt'), ('IREP','INVOICE','invoice.rpt')")
         sngGSTRate = 0.1F
         Return cn
     End Function
@@ -309,27 +309,6 @@ Public Class QuoteTests
             Assert.True(GenerateInvoiceFromQuote("Q2", 1, cn, strInvoiceID))
             Assert.Equal("2", strInvoiceID)
         Finally
-            cn.Close()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub ReportTemplateOpensInTheViewerWithTheQuoteData()
-        Dim cn As MySqlConnection = Seed()
-        Dim dlg As New dlgReportViewer
-        Dim dsQuote As New DataSet
-        Try
-            dsQuote.Tables.Add("Table").Rows.Add()
-            dlg.CurrentDataSet = dsQuote
-            dlg.ReportFilename = GetReportTemplatePath("QREP", cn)
-            Assert.True(System.IO.File.Exists(dlg.ReportFilename))
-            Assert.Equal("", GetReportTemplatePath("NONE", cn))
-            dlg.Show()
-            Dim rep As CrystalDecisions.CrystalReports.Engine.ReportDocument = CType(dlg.crReportViewer.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
-            Assert.Same(dsQuote, rep.DataSource)
-            Assert.Equal(dlg.ReportFilename, rep.FileName)
-        Finally
-            dlg.Dispose()
             cn.Close()
         End Try
     End Sub

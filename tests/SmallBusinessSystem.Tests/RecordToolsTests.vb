@@ -143,7 +143,7 @@ Public Class RecordToolsTests
     Public Sub ExportWritesChosenColumnsToCsv()
         Dim cn As MySqlConnection = SeedCompanies()
         Dim dlg As New dlgExportData
-        Dim strFile As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "sbs_export_test.csv")
+        Dim strFile As String = System.IO.Path.GetTempFileName()
         Try
             dlg.SourceTableName = SBS_CRM_COMPANY_TABLE_NAME
             dlg.CurrentDataSet = CompanyDataSet(cn)
@@ -240,7 +240,7 @@ Public Class RecordToolsTests
     Public Sub CalculatorStartsTheProgramNamedInSettings()
         Dim strFile As String = Application.StartupPath & "\" & SBS_INI_XML_FILENAME
         Dim strOld As String = ReadSettingsInXML("ExternalApps", SBS_THIRDPARTYAPP_CALC & "_PATH", strFile, "")
-        Dim strDir As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "sbs_calc_test")
+        Dim strDir As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "sbs_calc_test_" & System.Guid.NewGuid().ToString("N"))
         Dim strScript As String = System.IO.Path.Combine(strDir, "calc.sh")
         Dim strMarker As String = System.IO.Path.Combine(strDir, "started")
         Try
