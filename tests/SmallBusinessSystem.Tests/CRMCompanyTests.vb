@@ -8,10 +8,6 @@ Imports System.Reflection
 ''' </summary>
 Public Class CRMCompanyTests
 
-    Private Shared Sub Exec(ByVal cn As MySqlConnection, ByVal strSQL As String)
-        Call New MySqlCommand(strSQL, cn).ExecuteNonQuery()
-    End Sub
-
     ''' <summary>Two companies (C1, C2), one contact of C1 and one child row of each kind.</summary>
     Private Shared Function SeedCompanies() As MySqlConnection
         Dim cn As MySqlConnection = OpenConnection()
@@ -39,11 +35,6 @@ Public Class CRMCompanyTests
         frm.HasBeenChanged = False
         frm.Close()
         frm.Dispose()
-    End Sub
-
-    Private Shared Sub ClickToolbar(ByVal frm As frmCRMCompany, ByVal btn As ToolBarButton)
-        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic) _
-            .Invoke(frm.tlbCustCompany, New Object() {New ToolBarButtonClickEventArgs(btn)})
     End Sub
 
     Private Shared Function ItemTexts(ByVal lvw As ListView) As String
@@ -78,9 +69,9 @@ Public Class CRMCompanyTests
             frm.mnuNavFirst.PerformClick()
             Assert.Equal("C1", frm.txtCompanyID.Text)
             ' The toolbar acts on the button's text.
-            ClickToolbar(frm, frm.tbbNavLast)
+            ClickToolbar(frm.tbbNavLast)
             Assert.Equal("[Record No : 2 out of 2]", frm.lblRecordNumber.Text)
-            ClickToolbar(frm, frm.tbbNavPrevious)
+            ClickToolbar(frm.tbbNavPrevious)
             Assert.Equal("C1", frm.txtCompanyID.Text)
         Finally
             CloseForm(frm)
@@ -101,7 +92,7 @@ Public Class CRMCompanyTests
             frm.mnuNavNext.PerformClick()
 
             Exec(cn, "UPDATE CUSTOMER_COMPANY SET COMPANY_NAME = 'Birch Group' WHERE COMPANY_ID = 'C2'")
-            ClickToolbar(frm, frm.tbbRefresh)
+            ClickToolbar(frm.tbbRefresh)
             Assert.Equal("Birch Group", frm.txtCompanyName.Text)
             Assert.Equal("[Record No : 2 out of 2]", frm.lblRecordNumber.Text)
         Finally
@@ -115,7 +106,7 @@ Public Class CRMCompanyTests
         Dim cn As MySqlConnection = SeedCompanies()
         Dim frm As frmCRMCompany = OpenCompanyForm(cn)
         Try
-            ClickToolbar(frm, frm.tbbNewRecord)
+            ClickToolbar(frm.tbbNewRecord)
             Assert.Equal(SBS_FORM_MODE_NEW, frm.FormMode)
             Assert.Equal(SBS_AUTO_ASSIGNED, frm.txtCompanyID.Text)
             Assert.Equal("", frm.txtCompanyName.Text)

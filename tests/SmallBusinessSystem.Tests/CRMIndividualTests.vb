@@ -11,11 +11,11 @@ Public Class CRMIndividualTests
     Public Sub New()
         cn = OpenConnection()
         EmptyTables(cn, "CUSTOMER_INDIVIDUAL", "HISTORY", "DOCUMENTS", "EXTRA_INFO", "COUNTRIES", "LOOKUP_VALUES")
-        Exec("INSERT INTO CUSTOMER_INDIVIDUAL (CUSTOMER_ID, TITLE, FIRST_NAME, LAST_NAME, CITY, DOB, CREATION_DATE) VALUES " & _
+        Exec(cn, "INSERT INTO CUSTOMER_INDIVIDUAL (CUSTOMER_ID, TITLE, FIRST_NAME, LAST_NAME, CITY, DOB, CREATION_DATE) VALUES " & _
              "('C1', 'Ms', 'Ann', 'Adams', 'Sydney', '1980-03-04', NOW()), ('C2', 'Mr', 'Bob', 'Brown', 'Melbourne', '1975-06-07', NOW())")
-        Exec("INSERT INTO COUNTRIES VALUES ('Australia', 'NSW', 'Sydney', 'Bondi'), ('Australia', 'VIC', 'Melbourne', 'Carlton')")
-        Exec("INSERT INTO LOOKUP_VALUES VALUES ('" & SBS_MODULE_CRM_CUSTOMER & "', 'cboTitle', 'Mr'), ('" & SBS_MODULE_CRM_CUSTOMER & "', 'cboTitle', 'Ms')")
-        Exec("INSERT INTO HISTORY (HISTORY_ID, HISTORY_TEXT, TABLE_OWNER, KEY_FIELDNAME_1, KEY_FIELDVALUE_1, MODIFIED_TIME) VALUES " & _
+        Exec(cn, "INSERT INTO COUNTRIES VALUES ('Australia', 'NSW', 'Sydney', 'Bondi'), ('Australia', 'VIC', 'Melbourne', 'Carlton')")
+        Exec(cn, "INSERT INTO LOOKUP_VALUES VALUES ('" & SBS_MODULE_CRM_CUSTOMER & "', 'cboTitle', 'Mr'), ('" & SBS_MODULE_CRM_CUSTOMER & "', 'cboTitle', 'Ms')")
+        Exec(cn, "INSERT INTO HISTORY (HISTORY_ID, HISTORY_TEXT, TABLE_OWNER, KEY_FIELDNAME_1, KEY_FIELDVALUE_1, MODIFIED_TIME) VALUES " & _
              "('H1', 'Called', 'CUSTOMER_INDIVIDUAL', 'CUSTOMER_ID', 'C1', '2024-01-15 10:00:00'), " & _
              "('H2', 'Visited', 'CUSTOMER_INDIVIDUAL', 'CUSTOMER_ID', 'C1', '2023-12-01 10:00:00')")
         frm = New frmCRMIndividual
@@ -29,15 +29,6 @@ Public Class CRMIndividualTests
             frm.Close()
         End If
         cn.Close()
-    End Sub
-
-    Private Sub Exec(ByVal strSQL As String)
-        Call New MySqlCommand(strSQL, cn).ExecuteNonQuery()
-    End Sub
-
-    Private Sub ClickToolbar(ByVal tbb As ToolBarButton)
-        GetType(ToolBar).GetMethod("OnButtonClick", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic) _
-            .Invoke(frm.tlbCustomer, New Object() {New ToolBarButtonClickEventArgs(tbb)})
     End Sub
 
     Private Function ItemsOf(ByVal cbo As ComboBox) As String
@@ -135,8 +126,8 @@ Public Class CRMIndividualTests
     <Fact>
     Public Sub RefreshRereadsTheRecordAndLoadAllTheWholeTable()
         frm.mnuNavNext.PerformClick()
-        Exec("UPDATE CUSTOMER_INDIVIDUAL SET FIRST_NAME = 'Robert' WHERE CUSTOMER_ID = 'C2'")
-        Exec("INSERT INTO CUSTOMER_INDIVIDUAL (CUSTOMER_ID, FIRST_NAME, DOB) VALUES ('C3', 'Dan', '1970-01-01')")
+        Exec(cn, "UPDATE CUSTOMER_INDIVIDUAL SET FIRST_NAME = 'Robert' WHERE CUSTOMER_ID = 'C2'")
+        Exec(cn, "INSERT INTO CUSTOMER_INDIVIDUAL (CUSTOMER_ID, FIRST_NAME, DOB) VALUES ('C3', 'Dan', '1970-01-01')")
         frm.mnuRefreshRecord.PerformClick()
         Assert.Equal("Robert", frm.txtFirstName.Text)
         Assert.Equal(SBS_FORM_RECORD_LABEL_STUB & "2 out of 3]", frm.lblRecordNumber.Text)
@@ -149,9 +140,9 @@ Public Class CRMIndividualTests
     ' Delete asks for confirmation first; DeleteRecord then runs DeleteCustomerData and reloads.
     <Fact>
     Public Sub DeleteRemovesTheCustomerWithItsDetails()
-        Exec("INSERT INTO HISTORY (HISTORY_ID, TABLE_OWNER, KEY_FIELDNAME_1, KEY_FIELDVALUE_1) VALUES ('H3', 'CUSTOMER_INDIVIDUAL', 'CUSTOMER_ID', 'C2')")
-        Exec("INSERT INTO EXTRA_INFO (EXTRA_INFO_ID, KEY_FIELDNAME_1, KEY_FIELDVALUE_1) VALUES ('X1', 'CUSTOMER_ID', 'C1')")
-        Exec("INSERT INTO DOCUMENTS (DOCUMENT_ID, KEY_FIELDNAME_1, KEY_FIELDVALUE_1) VALUES ('D1', 'CUSTOMER_ID', 'C1')")
+        Exec(cn, "INSERT INTO HISTORY (HISTORY_ID, TABLE_OWNER, KEY_FIELDNAME_1, KEY_FIELDVALUE_1) VALUES ('H3', 'CUSTOMER_INDIVIDUAL', 'CUSTOMER_ID', 'C2')")
+        Exec(cn, "INSERT INTO EXTRA_INFO (EXTRA_INFO_ID, KEY_FIELDNAME_1, KEY_FIELDVALUE_1) VALUES ('X1', 'CUSTOMER_ID', 'C1')")
+        Exec(cn, "INSERT INTO DOCUMENTS (DOCUMENT_ID, KEY_FIELDNAME_1, KEY_FIELDVALUE_1) VALUES ('D1', 'CUSTOMER_ID', 'C1')")
         DeleteCustomerData(frm)
         frm.mnuLoadAllRecord.PerformClick()
         Assert.Equal("C2", frm.txtCustomerID.Text)

@@ -5,10 +5,6 @@
 ''' </summary>
 Public Class InvoiceTests
 
-    Private Shared Sub Exec(ByVal cn As MySqlConnection, ByVal strSQL As String)
-        Call New MySqlCommand(strSQL, cn).ExecuteNonQuery()
-    End Sub
-
     ''' <summary>Company C1 (30 days' terms, contact K1), C2 (no terms), the invoice generated from
     ''' quote Q1, and the paid invoice H1 made by hand. Returns the generated invoice's ID.</summary>
     Private Shared Function Seed(ByVal cn As MySqlConnection) As String
@@ -41,11 +37,6 @@ Public Class InvoiceTests
         frm.HasBeenChanged = False
         frm.Close()
         frm.DatabaseConnection.Close()
-    End Sub
-
-    Private Shared Sub ClickToolbar(ByVal frm As frmInvoice, ByVal tbb As ToolBarButton)
-        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-            .Invoke(frm.tlbInvoice, New Object() {New ToolBarButtonClickEventArgs(tbb)})
     End Sub
 
     <Fact>
@@ -81,10 +72,10 @@ Public Class InvoiceTests
             Assert.Equal("11.00", frm.txtInvoiceValue.Text)
             frm.mnuNavNext.PerformClick()
             Assert.Equal("[Record No : 2 out of 2]", frm.lblRecordNumber.Text)
-            ClickToolbar(frm, frm.tbbNavFirst)
+            ClickToolbar(frm.tbbNavFirst)
             Assert.Equal(strID, frm.txtInvoiceID.Text)
             frm.tbbUnlockRecord.Pushed = True   ' a toggle button is pushed by the click itself
-            ClickToolbar(frm, frm.tbbUnlockRecord)
+            ClickToolbar(frm.tbbUnlockRecord)
             Assert.Equal(SBS_FORM_MODE_UPDATE, frm.FormMode)
         Finally
             CloseForm(frm)

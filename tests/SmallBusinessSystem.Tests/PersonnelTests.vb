@@ -49,15 +49,6 @@ Public Class PersonnelTests
         Return CStr(Scalar(frm.DatabaseConnection, "SELECT PERSONNEL_ID FROM PERSONNEL WHERE FIRST_NAME = '" & strFirstName & "'"))
     End Function
 
-    Private Sub Exec(ByVal cn As MySqlConnection, ByVal strSQL As String)
-        Call New MySqlCommand(strSQL, cn).ExecuteNonQuery()
-    End Sub
-
-    Private Sub ClickToolbar(ByVal frm As frmPersonnel, ByVal btn As ToolBarButton)
-        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic) _
-            .Invoke(frm.tlbPersonnel, New Object() {New ToolBarButtonClickEventArgs(btn)})
-    End Sub
-
     <Fact>
     Public Sub NewPersonIsSavedWithWorkStatusAndAbsenceSettingRows()
         Dim cn As MySqlConnection = Setup()
@@ -97,7 +88,7 @@ Public Class PersonnelTests
             frm.mnuNavNext.PerformClick()
             Assert.Equal("Bob", frm.txtFirstName.Text)
             Assert.True(frm.rbCasual.Checked)
-            ClickToolbar(frm, frm.tbbNavFirst)
+            ClickToolbar(frm.tbbNavFirst)
             Assert.Equal("Ann", frm.txtFirstName.Text)
             frm.mnuNavLast.PerformClick()
             Assert.Equal("[Record No : 2 out of 2]", frm.lblRecordNumber.Text)
@@ -130,7 +121,7 @@ Public Class PersonnelTests
 
             ' The toggle button is pushed in by the click.
             frm.tbbUnlockRecord.Pushed = True
-            ClickToolbar(frm, frm.tbbUnlockRecord)
+            ClickToolbar(frm.tbbUnlockRecord)
             Assert.Equal(SBS_FORM_MODE_UPDATE, frm.FormMode)
             Assert.True(frm.cmdAddQualf.Enabled)
             frm.txtLastName.Text = "Brown"

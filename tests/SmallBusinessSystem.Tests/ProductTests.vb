@@ -35,10 +35,6 @@ Public Class ProductTests
         tp.GetMethod(strName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objTarget, args)
     End Sub
 
-    Private Sub ClickToolbar(ByVal frm As frmProduct, ByVal btn As ToolBarButton)
-        CallNonPublic(frm.tlbProduct, GetType(ToolBar), "OnButtonClick", New ToolBarButtonClickEventArgs(btn))
-    End Sub
-
     <Fact>
     Public Sub OpenShowsProductsWithGSTPricesAndMargins()
         Dim cn As MySqlConnection = Setup()
@@ -78,18 +74,18 @@ Public Class ProductTests
             Assert.Equal("P2", frm.txtProductID.Text)
             frm.mnuNavPrevious.PerformClick()
             Assert.Equal("P1", frm.txtProductID.Text)
-            ClickToolbar(frm, frm.tbbNavNext)
+            ClickToolbar(frm.tbbNavNext)
             Assert.Equal("P2", frm.txtProductID.Text)
             Assert.Equal("[Record No : 2 out of 2]", frm.lblRecordNumber.Text)
-            ClickToolbar(frm, frm.tbbNavFirst)
+            ClickToolbar(frm.tbbNavFirst)
             Assert.Equal("P1", frm.txtProductID.Text)
 
             frm.tbbUnlockRecord.Pushed = True
-            ClickToolbar(frm, frm.tbbUnlockRecord)
+            ClickToolbar(frm.tbbUnlockRecord)
             Assert.Equal(SBS_FORM_MODE_UPDATE, frm.FormMode)
             Assert.True(frm.cmdAddXtraInfo.Enabled)
 
-            ClickToolbar(frm, frm.tbbNewRecord)
+            ClickToolbar(frm.tbbNewRecord)
             Assert.Equal(SBS_FORM_MODE_NEW, frm.FormMode)
             Assert.Equal(SBS_AUTO_ASSIGNED, frm.txtProductID.Text)
             Assert.Equal("", frm.txtProductName.Text)

@@ -5,10 +5,6 @@
 ''' </summary>
 Public Class QuoteTests
 
-    Private Shared Sub Exec(ByVal cn As MySqlConnection, ByVal strSQL As String)
-        Call New MySqlCommand(strSQL, cn).ExecuteNonQuery()
-    End Sub
-
     ''' <summary>A customer, a company with a contact, two products (one a service), a report and
     ''' two quotes: Q1 for the customer with two lines, Q2 for the company with none.</summary>
     Private Shared Function Seed() As MySqlConnection
@@ -97,8 +93,7 @@ Public Class QuoteTests
             frm.mnuLoadAllRecord.PerformClick()
             Assert.Equal("Q1", frm.txtQuoteID.Text)
             ' The toolbar tells its buttons apart by caption.
-            GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-                .Invoke(frm.tlbQuote, New Object() {New ToolBarButtonClickEventArgs(frm.tbbNavLast)})
+            ClickToolbar(frm.tbbNavLast)
             Assert.Equal("Q2", frm.txtQuoteID.Text)
             Assert.Equal("[Record No : 2 out of 2]", frm.lblRecordNumber.Text)
         Finally

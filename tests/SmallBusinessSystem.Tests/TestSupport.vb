@@ -29,4 +29,14 @@ Public Module TestSupport
         Return New MySqlCommand(strSQL, cn).ExecuteScalar()
     End Function
 
+    Public Sub Exec(ByVal cn As MySqlConnection, ByVal strSQL As String)
+        Call New MySqlCommand(strSQL, cn).ExecuteNonQuery()
+    End Sub
+
+    ''' <summary>Clicks a toolbar button as a user does: its ToolBar raises ButtonClick with it.</summary>
+    Public Sub ClickToolbar(ByVal btn As ToolBarButton)
+        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+            .Invoke(btn.Parent, New Object() {New ToolBarButtonClickEventArgs(btn)})
+    End Sub
+
 End Module
