@@ -37,18 +37,18 @@ Partial Class dlgCompOpportunity
         Me.SuspendLayout()
 
         Me.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Call AddField("Topic", Me.cboTopic, "cboTopic", 11, 270)
+        Call AddLabelledField(Me, "Topic", Me.cboTopic, "cboTopic", 11, 270)
         Me.txtSummary.Multiline = True
         Me.txtSummary.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.txtSummary.Height = 80
-        Call AddField("Summary", Me.txtSummary, "txtSummary", 38, 270)
-        Call AddField("Contact Name", Me.cboContactName, "cboContactName", 125, 270)
+        Call AddLabelledField(Me, "Summary", Me.txtSummary, "txtSummary", 38, 270)
+        Call AddLabelledField(Me, "Contact Name", Me.cboContactName, "cboContactName", 125, 270)
         ' Short format, because the save parses the picker's Text with CDate.
         Me.dtpFollowupDate.Format = System.Windows.Forms.DateTimePickerFormat.Short
-        Call AddField("Follow-up Date", Me.dtpFollowupDate, "dtpFollowupDate", 152, 110)
+        Call AddLabelledField(Me, "Follow-up Date", Me.dtpFollowupDate, "dtpFollowupDate", 152, 110)
         Me.chkRemindUser.Text = "Remind me"
-        Call AddField("", Me.chkRemindUser, "chkRemindUser", 179, 110)
-        Call AddField("Importance", Me.cboImportance, "cboImportance", 206, 150)
+        Call AddLabelledField(Me, "", Me.chkRemindUser, "chkRemindUser", 179, 110)
+        Call AddLabelledField(Me, "Importance", Me.cboImportance, "cboImportance", 206, 150)
 
         Me.cmdSave.Enabled = False
         Me.cmdSave.Location = New System.Drawing.Point(200, 240)
@@ -75,20 +75,6 @@ Partial Class dlgCompOpportunity
         Me.Text = "Opportunity Details"
         Me.ResumeLayout(False)
 
-    End Sub
-
-    Private Sub AddField(ByVal strCaption As String, ByVal ctlField As System.Windows.Forms.Control, ByVal strName As String, ByVal intTop As Integer, ByVal intWidth As Integer)
-        Dim lblField As New System.Windows.Forms.Label()
-
-        lblField.Location = New System.Drawing.Point(8, intTop + 3)
-        lblField.Size = New System.Drawing.Size(104, 14)
-        lblField.Text = strCaption
-        ctlField.Location = New System.Drawing.Point(112, intTop)
-        ctlField.Width = intWidth
-        ctlField.Name = strName
-        ctlField.TabIndex = Me.Controls.Count
-        Me.Controls.Add(lblField)
-        Me.Controls.Add(ctlField)
     End Sub
 
 End Class

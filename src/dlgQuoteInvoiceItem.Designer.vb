@@ -38,19 +38,19 @@ Partial Class dlgQuoteInvoiceItem
         Me.SuspendLayout()
 
         Me.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Call AddField("Product ID", Me.cboProductID, "cboProductID", 11, 150)
-        Call AddField("Product Code", Me.cboProductCode, "cboProductCode", 38, 150)
+        Call AddLabelledField(Me, "Product ID", Me.cboProductID, "cboProductID", 11, 150)
+        Call AddLabelledField(Me, "Product Code", Me.cboProductCode, "cboProductCode", 38, 150)
         Me.txtItemDesc.Multiline = True
         Me.txtItemDesc.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.txtItemDesc.Height = 60
-        Call AddField("Description", Me.txtItemDesc, "txtItemDesc", 65, 270)
-        Call AddField("Quantity", Me.txtQuantity, "txtQuantity", 132, 80)
-        Call AddField("Unit Price ex GST", Me.txtPriceExGST, "txtPriceExGST", 159, 80)
+        Call AddLabelledField(Me, "Description", Me.txtItemDesc, "txtItemDesc", 65, 270)
+        Call AddLabelledField(Me, "Quantity", Me.txtQuantity, "txtQuantity", 132, 80)
+        Call AddLabelledField(Me, "Unit Price ex GST", Me.txtPriceExGST, "txtPriceExGST", 159, 80)
         ' GST and the price inc GST are worked out from the price ex GST.
         Me.txtGST.ReadOnly = True
-        Call AddField("GST", Me.txtGST, "txtGST", 186, 80)
+        Call AddLabelledField(Me, "GST", Me.txtGST, "txtGST", 186, 80)
         Me.txtPriceIncGST.ReadOnly = True
-        Call AddField("Unit Price inc GST", Me.txtPriceIncGST, "txtPriceIncGST", 213, 80)
+        Call AddLabelledField(Me, "Unit Price inc GST", Me.txtPriceIncGST, "txtPriceIncGST", 213, 80)
 
         Me.cmdSave.Enabled = False
         Me.cmdSave.Location = New System.Drawing.Point(200, 246)
@@ -77,20 +77,6 @@ Partial Class dlgQuoteInvoiceItem
         Me.Text = "Item Details"
         Me.ResumeLayout(False)
 
-    End Sub
-
-    Private Sub AddField(ByVal strCaption As String, ByVal ctlField As System.Windows.Forms.Control, ByVal strName As String, ByVal intTop As Integer, ByVal intWidth As Integer)
-        Dim lblField As New System.Windows.Forms.Label()
-
-        lblField.Location = New System.Drawing.Point(8, intTop + 3)
-        lblField.Size = New System.Drawing.Size(104, 14)
-        lblField.Text = strCaption
-        ctlField.Location = New System.Drawing.Point(112, intTop)
-        ctlField.Width = intWidth
-        ctlField.Name = strName
-        ctlField.TabIndex = Me.Controls.Count
-        Me.Controls.Add(lblField)
-        Me.Controls.Add(ctlField)
     End Sub
 
 End Class

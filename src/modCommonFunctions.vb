@@ -237,4 +237,23 @@ ErrorHandler:
         CreateListViewFromDS = False
     End Function
 
+    ''' <summary>
+    ''' Adds ctlField to frm at intTop, with its caption in a label on its left (a dialog laid out
+    ''' by code, one labelled row per field).
+    ''' </summary>
+    Public Sub AddLabelledField(ByVal frm As Form, ByVal strCaption As String, ByVal ctlField As Control, ByVal strName As String, _
+                                ByVal intTop As Integer, ByVal intWidth As Integer)
+        Dim lblField As New Label()
+
+        lblField.Location = New Point(8, intTop + 3)
+        lblField.Size = New Size(104, 14)
+        lblField.Text = strCaption
+        ctlField.Location = New Point(112, intTop)
+        ctlField.Width = intWidth
+        ctlField.Name = strName
+        ctlField.TabIndex = frm.Controls.Count
+        frm.Controls.Add(lblField)
+        frm.Controls.Add(ctlField)
+    End Sub
+
 End Module
