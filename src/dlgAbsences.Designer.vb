@@ -31,37 +31,26 @@ Partial Class dlgAbsences
         Me.cmdCancel = New System.Windows.Forms.Button()
         Me.SuspendLayout()
 
-        Me.cboAbsenceType.Name = "cboAbsenceType"
-        Me.txtNoOfHours.Name = "txtNoOfHours"
-        Me.dtpDateTaken.Name = "dtpDateTaken"
         ' Short dates, because the save functions read the picker back with CDate(.Text).
         Me.dtpDateTaken.Format = System.Windows.Forms.DateTimePickerFormat.Short
-        Me.txtReason.Name = "txtReason"
         Me.txtReason.Multiline = True
         Me.txtReason.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
 
         ' One labelled row per field, top to bottom.
-        Dim ctlFields() As System.Windows.Forms.Control = {Me.cboAbsenceType, Me.txtNoOfHours, Me.dtpDateTaken, Me.txtReason}
-        Dim strCaptions() As String = {"Absence Type", "No. of Hours", "Date Taken", "Reason"}
-        For intIndex As Integer = 0 To ctlFields.Length - 1
-            Dim lblField As New System.Windows.Forms.Label()
-            lblField.Text = strCaptions(intIndex)
-            lblField.SetBounds(8, 11 + intIndex * 28, 95, 16)
-            ctlFields(intIndex).SetBounds(108, 8 + intIndex * 28, 250, 21)
-            ctlFields(intIndex).TabIndex = intIndex
-            Me.Controls.Add(lblField)
-            Me.Controls.Add(ctlFields(intIndex))
-        Next
+        Call AddLabelledField(Me, "Absence Type", Me.cboAbsenceType, "cboAbsenceType", 8, 250)
+        Call AddLabelledField(Me, "No. of Hours", Me.txtNoOfHours, "txtNoOfHours", 36, 250)
+        Call AddLabelledField(Me, "Date Taken", Me.dtpDateTaken, "dtpDateTaken", 64, 250)
+        Call AddLabelledField(Me, "Reason", Me.txtReason, "txtReason", 92, 250)
         Me.txtReason.Height = 80
 
         Me.cmdSave.Enabled = False
         Me.cmdSave.Name = "cmdSave"
         Me.cmdSave.SetBounds(174, 180, 86, 31)
-        Me.cmdSave.TabIndex = 4
+        Me.cmdSave.TabIndex = 20
         Me.cmdSave.Text = "&Save"
         Me.cmdCancel.Name = "cmdCancel"
         Me.cmdCancel.SetBounds(272, 180, 86, 31)
-        Me.cmdCancel.TabIndex = 5
+        Me.cmdCancel.TabIndex = 21
         Me.cmdCancel.Text = "&Cancel"
         Me.Controls.Add(Me.cmdSave)
         Me.Controls.Add(Me.cmdCancel)

@@ -39,40 +39,29 @@ Partial Class dlgPersonnel_Qualf
         Me.cmdCancel = New System.Windows.Forms.Button()
         Me.SuspendLayout()
 
-        Me.cboQualificationID.Name = "cboQualificationID"
-        Me.cboQualfType.Name = "cboQualfType"
-        Me.txtQualfDesc.Name = "txtQualfDesc"
-        Me.dtpDateTaken.Name = "dtpDateTaken"
-        Me.dtpDateGranted.Name = "dtpDateGranted"
-        Me.dtpRenewalDate.Name = "dtpRenewalDate"
-        Me.txtVendor.Name = "txtVendor"
-        Me.chkRenewable.Name = "chkRenewable"
         ' Short dates, because the save functions read the pickers back with CDate(.Text).
         Me.dtpDateTaken.Format = System.Windows.Forms.DateTimePickerFormat.Short
         Me.dtpDateGranted.Format = System.Windows.Forms.DateTimePickerFormat.Short
         Me.dtpRenewalDate.Format = System.Windows.Forms.DateTimePickerFormat.Short
 
         ' One labelled row per field, top to bottom.
-        Dim ctlFields() As System.Windows.Forms.Control = {Me.cboQualificationID, Me.cboQualfType, Me.txtQualfDesc, Me.dtpDateTaken, Me.dtpDateGranted, Me.dtpRenewalDate, Me.txtVendor, Me.chkRenewable}
-        Dim strCaptions() As String = {"Qualification ID", "Type", "Description", "Date Taken", "Date Granted", "Renewal Date", "Vendor", "Renewable"}
-        For intIndex As Integer = 0 To ctlFields.Length - 1
-            Dim lblField As New System.Windows.Forms.Label()
-            lblField.Text = strCaptions(intIndex)
-            lblField.SetBounds(8, 11 + intIndex * 28, 95, 16)
-            ctlFields(intIndex).SetBounds(108, 8 + intIndex * 28, 250, 21)
-            ctlFields(intIndex).TabIndex = intIndex
-            Me.Controls.Add(lblField)
-            Me.Controls.Add(ctlFields(intIndex))
-        Next
+        Call AddLabelledField(Me, "Qualification ID", Me.cboQualificationID, "cboQualificationID", 8, 250)
+        Call AddLabelledField(Me, "Type", Me.cboQualfType, "cboQualfType", 36, 250)
+        Call AddLabelledField(Me, "Description", Me.txtQualfDesc, "txtQualfDesc", 64, 250)
+        Call AddLabelledField(Me, "Date Taken", Me.dtpDateTaken, "dtpDateTaken", 92, 250)
+        Call AddLabelledField(Me, "Date Granted", Me.dtpDateGranted, "dtpDateGranted", 120, 250)
+        Call AddLabelledField(Me, "Renewal Date", Me.dtpRenewalDate, "dtpRenewalDate", 148, 250)
+        Call AddLabelledField(Me, "Vendor", Me.txtVendor, "txtVendor", 176, 250)
+        Call AddLabelledField(Me, "Renewable", Me.chkRenewable, "chkRenewable", 204, 250)
 
         Me.cmdSave.Enabled = False
         Me.cmdSave.Name = "cmdSave"
         Me.cmdSave.SetBounds(174, 240, 86, 31)
-        Me.cmdSave.TabIndex = 8
+        Me.cmdSave.TabIndex = 20
         Me.cmdSave.Text = "&Save"
         Me.cmdCancel.Name = "cmdCancel"
         Me.cmdCancel.SetBounds(272, 240, 86, 31)
-        Me.cmdCancel.TabIndex = 9
+        Me.cmdCancel.TabIndex = 21
         Me.cmdCancel.Text = "&Cancel"
         Me.Controls.Add(Me.cmdSave)
         Me.Controls.Add(Me.cmdCancel)
