@@ -52,9 +52,9 @@ Partial Public Class frmInvoice
                 lvlItem.SubItems.Add(DBNullToString(drInvoiceDetails.Item("INVOICE_ITEM_DESC"), False))
                 lvlItem.SubItems.Add(Format(CSng(Val(DBNullToString(drInvoiceDetails.Item("PRICE_EX_GST"), False))), SBS_DEF_MONEY_FORMAT))
                 lvlItem.SubItems.Add(Format(CSng(Val(DBNullToString(drInvoiceDetails.Item("GST"), False))), SBS_DEF_MONEY_FORMAT))
-                ' GST is added up as stored per row, while the grand total below is multiplied by
-                ' quantity. Val turns an empty or non-numeric value into 0.
-                TotalGST = TotalGST + CSng(Val(DBNullToString(drInvoiceDetails.Item("GST"), False)))
+                ' GST is stored per unit, so it is multiplied by quantity, as the grand total below.
+                ' Val turns an empty or non-numeric value into 0.
+                TotalGST = TotalGST + CSng(Val(DBNullToString(drInvoiceDetails.Item("QUANTITY"), False))) * CSng(Val(DBNullToString(drInvoiceDetails.Item("GST"), False)))
                 lvlItem.SubItems.Add(Format(CSng(Val(DBNullToString(drInvoiceDetails.Item("PRICE_INC_GST"), False))), SBS_DEF_MONEY_FORMAT))
                 ' The line total is quantity times the price including GST. For example, 3 at
                 ' 11.00 gives 33.00.

@@ -58,9 +58,8 @@ Partial Public Class frmQuote
 
                 'Add up the GST value
                 objQuoteDetailsItem.SubItems.Add(Format(CSng(Val(DBNullToString(dtrQuoteDetails("GST"), False))), SBS_DEF_MONEY_FORMAT))
-                ' GST is summed once per line as stored in the GST column and is not multiplied by
-                ' QUANTITY, unlike the line total below.
-                sngTotalGST += CSng(Val(DBNullToString(dtrQuoteDetails("GST"), False)))
+                ' GST is stored per unit, so it is multiplied by QUANTITY, as the line total below.
+                sngTotalGST += CSng(Val(DBNullToString(dtrQuoteDetails("QUANTITY"), False))) * CSng(Val(DBNullToString(dtrQuoteDetails("GST"), False)))
 
                 objQuoteDetailsItem.SubItems.Add(Format(CSng(Val(DBNullToString(dtrQuoteDetails("PRICE_INC_GST"), False))), SBS_DEF_MONEY_FORMAT))
 

@@ -53,7 +53,7 @@ Public Class InvoiceTests
             Assert.Equal(SBS_COMPANY_TYPE_COMPANY, frm.cmdChangeCustType.Tag)
             Assert.True(frm.rbCurrent.Checked)
             Assert.Equal(2, frm.lstInvoiceDetails.Items.Count)
-            Assert.Equal("3.00", frm.txtTotalGST.Text)
+            Assert.Equal("7.00", frm.txtTotalGST.Text)
             Assert.Equal("77.00", frm.txtInvoiceValue.Text)
         Finally
             CloseForm(frm)
@@ -230,7 +230,7 @@ Public Class InvoiceTests
 
             frm.mnuRefreshRecord.PerformClick()
             Assert.Equal(3, frm.lstInvoiceDetails.Items.Count)
-            Assert.Equal("3.50", frm.txtTotalGST.Text)
+            Assert.Equal("9.00", frm.txtTotalGST.Text)
             Assert.Equal("99.00", frm.txtInvoiceValue.Text)
 
             frm.mnuUnlockRecord.PerformClick()

@@ -69,9 +69,9 @@ Public Class QuoteTests
             Assert.True(frm.rbCurrent.Checked)
             Assert.Equal("1:P001 2:P002", Lines(frm))
             Assert.Equal("110.00", frm.lstQuoteDetails.Items(1).SubItems(8).Text)
-            ' Quote value sums quantity x price inc GST; the GST total sums the stored GST per line.
+            ' Quote value sums quantity x price inc GST; the GST total sums quantity x stored GST.
             Assert.Equal("132.00", frm.txtQuoteValue.Text)
-            Assert.Equal("5.20", frm.txtTotalGST.Text)
+            Assert.Equal("12.00", frm.txtTotalGST.Text)
             Assert.Equal("[Record No : 1 out of 2]", frm.lblRecordNumber.Text)
             Assert.Equal(New Object() {"QREP"}, frm.cboReportTemplate.Items.Cast(Of Object).ToArray())
         Finally
