@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 Partial Module modSBS
 
     Public Const SBS_MODULE_PRODUCT As String = "PRODUCT"
-    Public Const SBS_WORKING_DAYS_IN_A_WEEK As Integer = 5
+    Public Const SBS_WORKING_DAYS_IN_A_WEEK As Integer = 7
     Public Const SBS_ABS_RECORD_TAG_RECORD As String = "RECORD"
 
     Public Function DeletePersonnelData(ByRef frmTarget As frmPersonnel) As Boolean

@@ -15,7 +15,7 @@ Public Class PersonnelTests
         ' The ID counters start again, so the rows keep the order in which they were added.
         Call New MySqlCommand("DELETE FROM PROGRAM_SETTINGS WHERE SETTINGS_NAME LIKE '%\_ABSRATE' OR SETTINGS_NAME IN " & _
             "('PERSONNEL_ID_COUNTER', 'PERSONNEL_ABS_ID_COUNTER', 'PERSONNEL_QUALF_ID_COUNTER', 'NEXT_OF_KIN_ID_COUNTER')", cn).ExecuteNonQuery()
-        ' The rates as Absence Setup keeps them: hours gained per period.
+        ' The rates as Absence Setup keeps them: hours gained per week.
         SaveSingleProgramSetting("ANNUAL_ABSRATE", "4", cn)
         SaveSingleProgramSetting("SICK_ABSRATE", "2", cn)
         Return cn
@@ -346,8 +346,8 @@ Public Class PersonnelTests
         Dim frm As frmPersonnel = OpenForm(cn)
         Dim dlg As dlgAbsences = Nothing
         Try
-            ' 50 days of service = 10 periods of 5 days; annual rate 4 hours a period gives 40 hours.
-            Dim strID As String = AddPerson(frm, "Ann", frm.rbFullTime, Today.AddDays(-50))
+            ' 70 days of service = 10 weeks; annual rate 4 hours a week gives 40 hours.
+            Dim strID As String = AddPerson(frm, "Ann", frm.rbFullTime, Today.AddDays(-70))
             AddAbsence(cn, strID, "ANNUAL", "12")
             AddAbsence(cn, strID, "SICK", "3")
             frm.mnuRefreshRecord.PerformClick()
