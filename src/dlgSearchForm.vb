@@ -162,7 +162,7 @@ ErrorHandler:
 
         Me.SQLSearchClause = txtSQLClause.Text
 
-        Me.Hide()
+        Me.Close()
 
         Exit Sub
 

@@ -239,8 +239,9 @@ End Sub
         Else
             SelectedRecordID = objListViewItem.Text
         End If
-        ' Hiding rather than closing leaves the form and SelectedRecordID for the caller to read.
-        Me.Hide()
+        ' Closing a dialog shown with ShowDialog hides it without disposing it, so the caller still
+        ' reads SelectedRecordID.
+        Me.Close()
 
 Exit Sub
 
