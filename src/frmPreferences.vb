@@ -107,6 +107,7 @@ L0:     SBSErrorHandling("frmPreferences.vb", "panROBox_DoubleClick", Err.Number
 
         strPrevPath = txtDocRootPath.Text
         fldDocRootBrowse.Description = "Please select the root folder for document storage "
+        fldDocRootBrowse.SelectedPath = strPrevPath
         fldDocRootBrowse.ShowDialog()
         txtDocRootPath.Text = fldDocRootBrowse.SelectedPath
 
