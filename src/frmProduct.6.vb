@@ -644,6 +644,7 @@ ErrorHandler:
                 cmdAddXtraInfo.Enabled = False
                 cmdRemoveXtraInfo.Enabled = False
 
+                mnuUnlockRecord.Enabled = True
                 Call UnlockOrLockRecord(True)
                 Me.Text = SBS_PRODUCT_FORM_DEF_TITLE
                 HasBeenChanged = False

@@ -4,7 +4,7 @@ Partial Module modSBS
     Public Const SBS_PERSONNEL_FULLTIME As String = "FULLTIME"
     Public Const SBS_PERSONNEL_PARTTIME As String = "PARTTIME"
     Public Const SBS_PERSONNEL_CASUAL As String = "CASUAL"
-    Public Const SBS_DEF_LONG_DATE_FORMAT As String = "dddd, d MMMM yyyy"
+    Public Const SBS_DEF_LONG_DATE_FORMAT As String = "d MMMM yyyy"
     Public Const SBS_DEF_SHORT_TIME_AMPM_FORMAT As String = "hh:mm tt"
     Public Const SBS_ABS_RECORD_TAG_SETTING As String = "SETTING"
 
