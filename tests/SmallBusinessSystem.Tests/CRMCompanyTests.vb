@@ -411,7 +411,7 @@ Public Class CRMCompanyTests
     <Fact>
     Public Sub DocumentIsCopiedOrMovedUnderItsOwnerFolderAndRecorded()
         Dim cn As MySqlConnection = SeedCompanies()
-        Dim strSettings As String = Application.StartupPath & "\" & SBS_INI_XML_FILENAME
+        Dim strSettings As String = SettingsFile()
         Dim strOldRoot As String = ReadSettingsInXML("Settings", "Document Root Path", strSettings, "", False)
         Dim strRoot As String = Path.Combine(Path.GetTempPath(), "sbs-docs-" & Guid.NewGuid().ToString("N"))
         Dim strSource As String = Path.Combine(Path.GetTempPath(), "offer-" & Guid.NewGuid().ToString("N") & ".txt")

@@ -1,6 +1,6 @@
 Public Class MainWindowTests
 
-    Private ReadOnly strSettingsFile As String = Application.StartupPath & "\" & SBS_INI_XML_FILENAME
+    Private ReadOnly strSettingsFile As String = SettingsFile()
 
     <Fact>
     Public Sub StartUpConnectsAndLoadsSettings()
@@ -43,7 +43,7 @@ Public Class MainWindowTests
             frm.pnlDate.Text = ""
             frm.pnlTime.Text = ""
             TickTimer(frm, 1)
-            Assert.Equal(Format(Today, SBS_DEF_LONG_DATE_FORMAT), frm.pnlDate.Text)
+            Assert.Equal(Format(Today, "d MMMM yyyy"), frm.pnlDate.Text)
             Assert.Equal(Format(Now, SBS_DEF_SHORT_TIME_AMPM_FORMAT), frm.pnlTime.Text)
         Finally
             frm.DatabaseConnection.Close()
@@ -100,9 +100,9 @@ Public Class MainWindowTests
         Dim frmAbt As New frmAbout
         Try
             frmSplash.Show()
-            Assert.EndsWith("(v" & Application.ProductVersion & ")", frmSplash.lblSystemName.Text)
+            Assert.EndsWith("(v1.0.0)", frmSplash.lblSystemName.Text)
             frmAbt.Show()
-            Assert.Equal("v" & Application.ProductVersion, frmAbt.lblVersion.Text)
+            Assert.Equal("v1.0.0", frmAbt.lblVersion.Text)
         Finally
             frmSplash.Close()
             frmAbt.Close()

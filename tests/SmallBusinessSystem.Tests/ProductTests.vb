@@ -120,6 +120,11 @@ Public Class ProductTests
 
             frm.mnuLoadAllRecord.PerformClick()
             Assert.Equal("[Record No : 1 out of 3]", frm.lblRecordNumber.Text)
+
+            ' File > Unlock Record works again after the save.
+            Assert.True(frm.mnuUnlockRecord.Enabled)
+            frm.mnuUnlockRecord.PerformClick()
+            Assert.Equal("Product Module - [UPDATE]", frm.Text)
         Finally
             CloseAll(frm, cn)
         End Try
@@ -230,7 +235,7 @@ Public Class ProductTests
 
     <Fact>
     Public Sub ImageUploadedShownAndDeletedWithItsRecord()
-        Dim strSettings As String = Application.StartupPath & "/" & SBS_INI_XML_FILENAME
+        Dim strSettings As String = SettingsFile()
         Dim strOriginal As String = IO.File.ReadAllText(strSettings)
         Dim strRoot As String = IO.Path.Combine(IO.Path.GetTempPath(), "sbs_prodimg")
         Dim strSource As String = IO.Path.Combine(IO.Path.GetTempPath(), "sbs_widget.png")

@@ -93,7 +93,7 @@ Public Class RecordToolsTests
     <Fact>
     Public Sub SearchStyleComesFromSettingsAndMenu()
         Dim cn As MySqlConnection = SeedCompanies()
-        Dim strFile As String = Application.StartupPath & "\" & SBS_INI_XML_FILENAME
+        Dim strFile As String = SettingsFile()
         Dim strEasy As String = ReadSettingsInXML("Settings", "EasySearch", strFile, "False")
         Dim strAdvanced As String = ReadSettingsInXML("Settings", "AdvancedSearch", strFile, "False")
         Dim frm As frmCRMCompany = Nothing
@@ -238,7 +238,7 @@ Public Class RecordToolsTests
 
     <Fact>
     Public Sub CalculatorStartsTheProgramNamedInSettings()
-        Dim strFile As String = Application.StartupPath & "\" & SBS_INI_XML_FILENAME
+        Dim strFile As String = SettingsFile()
         Dim strOld As String = ReadSettingsInXML("ExternalApps", SBS_THIRDPARTYAPP_CALC & "_PATH", strFile, "")
         Dim strDir As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "sbs_calc_test_" & System.Guid.NewGuid().ToString("N"))
         Dim strScript As String = System.IO.Path.Combine(strDir, "calc.sh")

@@ -19,6 +19,16 @@ Public Module TestSupport
         Return cn
     End Function
 
+    ''' <summary>
+    ''' The settings file under the test host's StartupPath, where the program reads and saves it,
+    ''' first made the same as the one beside the test assembly, whatever an earlier run left there.
+    ''' </summary>
+    Public Function SettingsFile() As String
+        Dim strFile As String = Application.StartupPath & "\" & SBS_INI_XML_FILENAME
+        IO.File.Copy(AppDomain.CurrentDomain.BaseDirectory & "\" & SBS_INI_XML_FILENAME, strFile, True)
+        Return strFile
+    End Function
+
     Public Sub EmptyTables(ByVal cn As MySqlConnection, ByVal ParamArray strTables() As String)
         For Each strTable As String In strTables
             Call New MySqlCommand("DELETE FROM " & strTable, cn).ExecuteNonQuery()
