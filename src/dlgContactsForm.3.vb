@@ -578,9 +578,11 @@ PROC_ERR:
 
         End If
 
-        ' The dialog closes whether or not the insert or update returned True. On failure
+        ' The dialog closes only when the insert or update returned True. On failure
         ' HasBeenChanged stays True and no success message is shown.
-        Me.Close()
+        If blnCorrectData = True Then
+            Me.Close()
+        End If
 
         Exit Sub
 
@@ -618,7 +620,7 @@ PROC_ERR:
         Me.txtAddress2.Text = DBNullToString(drData("ADDRESS_2"))
 
 
-        Me.dtpDateOfBirth.Value = DBNullToDate(drData("DOB"), #12:00:00 AM#)
+        Me.dtpDateOfBirth.Value = DBNullToDate(drData("DOB"), Me.dtpDateOfBirth.MinDate)
 
         Me.cboCity.Text = DBNullToString(drData("CITY"))
         Me.cboSuburb.Text = DBNullToString(drData("SUBURB"))
@@ -681,7 +683,7 @@ PROC_ERR:
 
         If HasBeenChanged = True Then
             ' Only Yes saves. No and Cancel both return without saving, and callers cannot tell
-            ' them apart. A save from here also closes the dialog through SaveContactData.
+            ' them apart. A successful save from here also closes the dialog through SaveContactData.
             If MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", vbYesNoCancel, "Content has been changed") = vbYes Then
                 ' New mode inserts; browse and update mode both update.
                 If FormMode = SBS_FORM_MODE_NEW Then
