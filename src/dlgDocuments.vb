@@ -387,6 +387,13 @@ Err_Handler: SBSErrorHandling("dlgDocuments.vb", "PopulateScreen", Err.Number, E
         If blnInsert = True Then
             If InsertDocuments(Me, strStoragepath) Then
                 MsgBox("The record was successfully inserted", MsgBoxStyle.Information, "Successful insertion")
+            Else
+                If rbMoveFile.Checked = True Then
+                    File.Move(strStoragepath, txtDocPath.Text)
+                ElseIf rbCopyFile.Checked = True Then
+                    File.Delete(strStoragepath)
+                End If
+                Exit Sub
             End If
         Else
             If UpdateDocuments(Me) Then
@@ -394,7 +401,7 @@ Err_Handler: SBSErrorHandling("dlgDocuments.vb", "PopulateScreen", Err.Number, E
             End If
         End If
 
-        ' The dialog closes whether or not the insert or update reported success.
+        ' The dialog closes after a successful insert, and after an update whether or not it reported success.
         Me.Close()
         '--MODULE CONTROL ENDS HERE--
 
