@@ -269,7 +269,7 @@ ErrorHandler:
         Me.sfdExportFile.Filter = "Comma Separated File (*." & SBS_CSV_FILE_EXT & ")|*." & SBS_CSV_FILE_EXT
         Me.sfdExportFile.Title = "Please specify the export filename"
 
-        Me.sfdExportFile.ShowDialog(Me)
+        If Me.sfdExportFile.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
         ' A blank file name leaves the current output path unchanged.
         If Trim(Me.sfdExportFile.FileName) = "" Then
@@ -310,7 +310,7 @@ ErrorHandler:
 
         Me.lstDBFields.Items.Clear()
 
-        drInitDataRow = Me.CurrentDataSet.Tables(0).Rows(0)
+        If Me.CurrentDataSet.Tables(0).Rows.Count > 0 Then drInitDataRow = Me.CurrentDataSet.Tables(0).Rows(0)
 
         ' Every column of the first table is offered, in column order; the sorted list then shows
         ' them alphabetically.
