@@ -235,10 +235,12 @@ ERROR_HANDLER:
         ' selection, SelectedIndexChanged loads this table once more. The reload sets the same
         ' text, so it does not fire again.
         cboLookupSection.Text = "Standard Lookup"
-        ' The list is rebuilt only when rows come back. With zero rows, its earlier contents are
-        ' left in place.
+        ' The list is rebuilt only when rows come back. With zero rows, its earlier items are
+        ' cleared.
         If intRecordCount > 0 Then
             blnResult = Small_Business_System.CreateListViewFromDS(dsTempDataSet, lstLookupTable, HorizontalAlignment.Left, 140)
+        Else
+            lstLookupTable.Items.Clear()
         End If
         lblInfo.Text = "Standard lookup table contain " & intRecordCount & " row(s)"
         Exit Sub
@@ -256,6 +258,8 @@ ERROR_HANDLER:
         cboLookupSection.Text = "Countries"
         If intRecordCount > 0 Then
             blnResult = Small_Business_System.CreateListViewFromDS(dsTempDataSet, lstLookupTable, HorizontalAlignment.Left, 140)
+        Else
+            lstLookupTable.Items.Clear()
         End If
         lblInfo.Text = "Countries lookup table contain " & intRecordCount & " row(s)"
         Exit Sub
