@@ -125,6 +125,10 @@ ErrorHandler:
 
         strSQLWhereClausePart = ComposeSQLString(cboFieldName.Text, cboOperators.Text, txtValue.Text, CurrentDataSet)
 
+        If strSQLWhereClausePart.StartsWith("ERR:") Then
+            Exit Sub
+        End If
+
         If Trim(txtSQLClause.Text <> "") Then
             If rbANDClause.Checked = True Then
                 txtSQLClause.Text += " AND " & strSQLWhereClausePart & vbNewLine
@@ -257,6 +261,7 @@ ErrorHandler:
             Case "System.DateTime"  'its type is datetime
                 strClauseString = strClauseString & "'" & Format(CDate(strValue), "yyyy/MM/dd") & "'"
             Case Else
+                strClauseString = strClauseString & "'" & strValue & "'"
         End Select
 
         ComposeSQLString = strClauseString
