@@ -15,6 +15,7 @@ Public Class dlgSystemEvents
     Private blnHasBeenChanged As Boolean
     Private dsCurrentDataSet As DataSet
     Private blnInsertMode As Boolean
+    Private itmLaunchItem As ListViewItem
 
     ' =========================================
     ' Connection to database functions
@@ -109,12 +110,12 @@ ErrorHandler:
         intSnooze = Trim(strSnoozeTime)
 
         ' Val reads the leading number of the typed text, so "15abc" gives 15. With an interval of
-        ' 5, entering 12 leaves 2 and is rejected, while 25 leaves 0 and passes. Empty or zero
-        ' text also leaves 0, passes, and snoozes to the current time.
+        ' 5, entering 12 leaves 2 and is rejected, while 25 leaves 0 and passes. Empty, zero or
+        ' negative text is rejected.
         singSnoozeCheck = Val(cboSnoozeFor.Text) Mod intSnooze
 
-        If singSnoozeCheck > 0 Then
-            MsgBox("The custom value of snooze must be a multiple of " & intSnooze, MsgBoxStyle.Information, "Invalid custom snooze value")
+        If singSnoozeCheck <> 0 Or Val(cboSnoozeFor.Text) <= 0 Then
+            MsgBox("The custom value of snooze must be a positive multiple of " & intSnooze, MsgBoxStyle.Information, "Invalid custom snooze value")
             Exit Sub
         Else
             ' At least one item is selected, snooze the selected item(s)
@@ -178,6 +179,7 @@ ErrorHandler:
         End If
 
         itmEventToBeLaunched = lvwSystemEvents.SelectedItems(0)
+        itmLaunchItem = itmEventToBeLaunched
         ' The module ID is the first subitem, as set in PopulateEventsListView. The Select chooses
         ' which record form opens.
         strModuleID = itmEventToBeLaunched.SubItems(1).Text
@@ -218,6 +220,7 @@ ErrorHandler:
 
         For intItemCount = 0 To lvwSystemEvents.SelectedItems.Count - 1
             itmEventToBeLaunched = lvwSystemEvents.SelectedItems(intItemCount)
+            itmLaunchItem = itmEventToBeLaunched
             strModuleID = itmEventToBeLaunched.SubItems(1).Text
 
             Select Case strModuleID
@@ -249,7 +252,7 @@ ErrorHandler:
         ' Make all item selected
         For intItemCount = 0 To lvwSystemEvents.Items.Count - 1
             ' Selects every row so that DismissSelectedItems covers the whole list. The dialog
-            ' then closes whatever is left.
+            ' then closes once the list is empty.
             lvwSystemEvents.Items(intItemCount).Selected = True
         Next
 
@@ -257,7 +260,7 @@ ErrorHandler:
         DismissSelectedItems()
 
         ' If everything has been dismissed then close the dialog
-        Me.Close()
+        If lvwSystemEvents.Items.Count < 1 Then Me.Close()
         Exit Sub
 ErrorHandler:
         SBSErrorHandling("dlgSystemEvents.vb", "cmdDismissAll_Click", Err.Number, Err.Source, Err.Description, "", "")
@@ -382,16 +385,16 @@ ErrorHandler:
             ' other values.
             strItemKey = Split(itmEventItem.Tag, ",")
 
-            ' NEXT_REMINDER is built from this machine's clock, but the load filter compares it
-            ' with the server's NOW(). Any clock difference between the two shifts when a snoozed
-            ' event reappears.
-            strSQLStatement = "UPDATE SYSTEM_EVENTS SET NEXT_REMINDER = '" & _
-                                Format(Now.AddMinutes(Val(cboSnoozeFor.Text)), SBS_DEF_MYSQL_DATETIME_FORMAT) & _
-                                "' WHERE EVENT_ID = '" & MySqlHelper.EscapeString(strItemKey(0)) & _
+            ' NEXT_REMINDER is built from the server's NOW(), the same clock that the load filter
+            ' compares it with.
+            strSQLStatement = "UPDATE SYSTEM_EVENTS SET NEXT_REMINDER = NOW() + INTERVAL " & _
+                                CLng(Val(cboSnoozeFor.Text)) & _
+                                " MINUTE WHERE EVENT_ID = '" & MySqlHelper.EscapeString(strItemKey(0)) & _
                                 "' AND KEY_RECORD_1 = '" & MySqlHelper.EscapeString(strItemKey(1)) & _
                                 "' AND KEY_RECORD_2 = '" & MySqlHelper.EscapeString(strItemKey(2)) & _
                                 "' AND KEY_RECORD_3 = '" & MySqlHelper.EscapeString(strItemKey(3)) & "' "
             blnResult = ExecuteMySQLStatement(strSQLStatement, DatabaseConnection, "")
+            If Not blnResult Then Exit Sub
         Next
 
         ' After snooze, remove the selected item(s) immediately
@@ -418,12 +421,12 @@ ErrorHandler:
         objProduct = New frmProduct
 
         ' Format the item key to an array
-        strItemKey = Split(lvwSystemEvents.SelectedItems(0).Tag, ",")
+        strItemKey = Split(itmLaunchItem.Tag, ",")
 
         ' Initialise connection and set the product ID that has been selected and show
         ' the instance to avoid duplicating the code on opening the instance in frmProduct
         objProduct.DatabaseConnection = DatabaseConnection
-        ' Opens the record of the first selected item only. KEY_RECORD_1 holds the product ID.
+        ' Opens the record of the item being launched. KEY_RECORD_1 holds the product ID.
         objProduct.ProductID = strItemKey(1)
         objProduct.Show()
         Exit Sub
@@ -453,6 +456,7 @@ ErrorHandler:
                                 "' AND KEY_RECORD_3 = '" & MySqlHelper.EscapeString(strItemKey(3)) & "' "
 
             blnResult = ExecuteMySQLStatement(strSQLStatement, DatabaseConnection, "")
+            If Not blnResult Then Exit Sub
 
         Next
 
@@ -478,12 +482,12 @@ ErrorHandler:
         objCompany = New frmCRMCompany
 
         ' Format the item key to an array
-        strItemKey = Split(lvwSystemEvents.SelectedItems(0).Tag, ",")
+        strItemKey = Split(itmLaunchItem.Tag, ",")
 
         ' Initialise connection and set the company ID that has been selected and show
         ' the instance to avoid duplicating the code on opening the instance in frmCRMCompany
         objCompany.DatabaseConnection = DatabaseConnection
-        ' Opens the record of the first selected item only. KEY_RECORD_1 holds the company ID.
+        ' Opens the record of the item being launched. KEY_RECORD_1 holds the company ID.
         objCompany.CompanyID = strItemKey(1)
         objCompany.Show()
         Exit Sub
@@ -500,12 +504,12 @@ ErrorHandler:
         objPersonnel = New frmPersonnel
 
         ' Format the item key to an array
-        strItemKey = Split(lvwSystemEvents.SelectedItems(0).Tag, ",")
+        strItemKey = Split(itmLaunchItem.Tag, ",")
 
         ' Initialise connection and set the personnel ID that has been selected and show
         ' the instance to avoid duplicating the code on opening the instance in frmPersonnel
         objPersonnel.DatabaseConnection = DatabaseConnection
-        ' Opens the record of the first selected item only. KEY_RECORD_1 holds the personnel ID.
+        ' Opens the record of the item being launched. KEY_RECORD_1 holds the personnel ID.
         objPersonnel.PersonnelID = strItemKey(1)
         objPersonnel.Show()
         Exit Sub
@@ -522,13 +526,13 @@ ErrorHandler:
         objInvoice = New frmInvoice
 
         ' Format the item key to an array
-        strItemKey = Split(lvwSystemEvents.SelectedItems(0).Tag, ",")
+        strItemKey = Split(itmLaunchItem.Tag, ",")
 
         ' Initialise connection and set the invoice ID and version that have been selected and show
         ' the instance to avoid duplicating the code on opening the instance in frmInvoice
         objInvoice.DatabaseConnection = DatabaseConnection
         ' KEY_RECORD_1 holds the invoice ID and KEY_RECORD_2 the version, both taken from the
-        ' first selected item.
+        ' item being launched.
         objInvoice.InvoiceID = strItemKey(1)
         objInvoice.InvoiceVer = strItemKey(2)
         objInvoice.Show()
