@@ -616,6 +616,7 @@ myerrhandler:
         ' ShowDialog blocks until the dialog closes. The list is reread afterwards whether the
         ' contact was saved or cancelled.
         dlgContacts.ShowDialog()
+        dlgContacts.Dispose()
 
         PopulateContactListView(txtCompanyID.Text)
 
@@ -652,6 +653,7 @@ myerrhandler:
              & " - "
 
             dlgContacts.ShowDialog()
+            dlgContacts.Dispose()
 
             PopulateContactListView(txtCompanyID.Text)
 
