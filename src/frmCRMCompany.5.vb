@@ -71,10 +71,10 @@ ErrorHandler:
 
         blnLoadData = RetrieveMySQLData(SQLQuery, DatabaseConnection, rsTemp, intRecordCount, 0, "")
 
-        ' The state list is cleared only when the query returns rows. For a country with no
-        ' states, the previous country's states stay in the list.
+        ' The state list is cleared before any rows are added. For a country with no
+        ' states, the list stays empty.
+        cboState.Items.Clear()
         If intRecordCount > 0 Then
-            cboState.Items.Clear()
             For intCounter = 0 To rsTemp.Tables(0).Rows.Count - 1
                 tmpDataRow = rsTemp.Tables(0).Rows(intCounter)
                 ' Blank names are skipped so the list holds no empty entries.
@@ -264,7 +264,7 @@ ErrorHandler:
             End If
         End If
         ' The dialog is closed and released once its selection has been read.
-        dlgTableView.Close()
+        dlgTableView.Dispose()
         dlgTableView = Nothing
         Exit Sub
 
