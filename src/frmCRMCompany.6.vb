@@ -54,6 +54,11 @@ ErrorHandler:
     Private Sub cmdAddDocs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddDocs.Click
         On Error GoTo ErrorHandler
 
+        If txtCompanyID.Text = "" Or txtCompanyID.Text = SBS_AUTO_ASSIGNED Then
+            MsgBox("Cannot add documents when company record is empty or unsaved", MsgBoxStyle.Information, "Empty or unsaved record")
+            Exit Sub
+        End If
+
         Dim frmDocument As New dlgDocuments
 
         frmDocument.Owner = Me
@@ -76,6 +81,7 @@ ErrorHandler:
         frmDocument.CallerModuleID = SBS_MODULE_CRM_COMPANY
 
         frmDocument.ShowDialog()
+        frmDocument.Dispose()
 
         ' The document list is reloaded after the modal dialog closes so that a document added
         ' there shows up at once.
@@ -114,6 +120,7 @@ ErrorHandler:
         frmDocument.FormMode = Me.FormMode
 
         frmDocument.ShowDialog()
+        frmDocument.Dispose()
 
         PopulateDocumentListBox(txtCompanyID.Text)
 
