@@ -4,6 +4,8 @@ Imports Microsoft.Office.Interop.Outlook
 Partial Public Class frmCRMCompany
     Inherits Form
 
+    Private strLastSearchClause As String = ""
+
     ' ****** Change screen properties and fields according to the form's mode
     Private Sub ChangeFormMode(ByVal strMode As String)
         On Error GoTo ChangeFormMode_Error
@@ -248,12 +250,12 @@ UnlockOrLockRecord_Error:
         Dim blnDeleteResult As Boolean
         blnDeleteResult = DeleteCompanyData(Me)
 
-        ' Delete the company's own document folder, then its contacts' document folders
-        blnDeleteResult = DeleteDocumentFolder(SBS_CRM_COMPANY_TABLE_NAME, "COMPANY_ID", txtCompanyID.Text)
-        blnDeleteResult = DeleteDocumentFolder(SBS_CRM_COMPANY_CONTACT_TABLE_NAME, "COMPANY_ID", txtCompanyID.Text)
+        ' Once the rows are gone, delete the company's own document folder, then its contacts'
+        ' document folders
+        If blnDeleteResult Then blnDeleteResult = DeleteDocumentFolder(SBS_CRM_COMPANY_TABLE_NAME, "COMPANY_ID", txtCompanyID.Text)
+        If blnDeleteResult Then blnDeleteResult = DeleteDocumentFolder(SBS_CRM_COMPANY_CONTACT_TABLE_NAME, "COMPANY_ID", txtCompanyID.Text)
 
-        ' blnDeleteResult was reassigned by DeleteDocumentFolder, so only the folder result
-        ' decides which message is shown.
+        ' The row delete and both folder deletes decide which message is shown.
         If blnDeleteResult = True Then
             MsgBox("Record was deleted", vbOKOnly + vbInformation, "Record deleted")
         Else
@@ -277,6 +279,7 @@ DeleteRecord_Error:
         On Error GoTo LoadAllRecords_Error
 
         CheckForChanges()
+        strLastSearchClause = ""
         Dim intRecordCount As Integer
         ' Empty filter and sort strings load the whole company table. LastSQLCommand keeps this
         ' query for later use.
@@ -315,16 +318,22 @@ LoadAllRecords_Error:
 
         Dim intRecordCount As Integer
         Dim intCurrentRecordNumber As Integer
+        Dim intRowIndex As Integer
 
-        CurrentDataSet = LoadMySQLTableIntoDataSet(SBS_CRM_COMPANY_TABLE_NAME, DatabaseConnection, "", "", intRecordCount, LastSQLQuery)
+        CurrentDataSet = LoadMySQLTableIntoDataSet(SBS_CRM_COMPANY_TABLE_NAME, DatabaseConnection, strLastSearchClause, "", intRecordCount, LastSQLQuery)
         LastSQLCommand = LastSQLQuery
 
         If CurrentDataSet.Tables(0).Rows.Count > 0 Then
             Dim blnDataLoaded As Boolean
-            ' Refresh reopens the same row position, not the same company ID. The whole table is
-            ' reloaded, so if rows were added or removed elsewhere, the same position can show a
-            ' different company.
+            ' Refresh reruns the last query and reopens the row of the company on screen. Only
+            ' when that company is no longer there does the same row position open.
             intCurrentRecordNumber = CurrentRowPointer
+            For intRowIndex = 0 To CurrentDataSet.Tables(0).Rows.Count - 1
+                If DBNullToString(CurrentDataSet.Tables(0).Rows(intRowIndex).Item("COMPANY_ID"), False) = txtCompanyID.Text Then
+                    intCurrentRecordNumber = intRowIndex
+                    Exit For
+                End If
+            Next
             blnDataLoaded = NavigateToRecordNumber(intCurrentRecordNumber, CurrentDataSet, CurrentDataRow, CurrentRowPointer)
             blnDataLoaded = PopulateScreen(CurrentDataRow)
         End If
@@ -499,10 +508,12 @@ DeletingContact_Error:
             ' A blank clause means the dialog was closed without building a search, so the current
             ' data stays on screen.
             If Trim(dlgSBSSearchForm.SQLSearchClause) = "" Then
+                dlgSBSSearchForm.Dispose()
                 Exit Sub
             Else
                 strSearchSQLClause = dlgSBSSearchForm.SQLSearchClause
             End If
+            dlgSBSSearchForm.Dispose()
             dlgSBSSearchForm = Nothing
         Else
             strSearchSQLClause = BuildEasySearchWhereSQL(Me)
@@ -516,6 +527,7 @@ DeletingContact_Error:
 
         If intSearchRecordCount > 0 Then
             CurrentDataSet = dsReturnDataSet
+            strLastSearchClause = strSearchSQLClause
             ' A search with hits always starts at row 0 of the new result set.
             blnDataLoaded = NavigateToRecordNumber(0, CurrentDataSet, CurrentDataRow, CurrentRowPointer)
         Else
