@@ -348,6 +348,7 @@ ErrorHandler:
         Dim strSQL As String
 
         Dim strHistoryID As String
+        Dim blnAllExecuted As Boolean = True
 
         If Me.lvwCRMCompHistory.SelectedItems.Count <= 0 Then Exit Sub
         If MsgBox("Are you sure that you wish to delete these histories? Deleted histories cannot be restored.", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "Delete history") = MsgBoxResult.No Then Exit Sub
@@ -360,9 +361,14 @@ ErrorHandler:
             strSQL = "DELETE FROM HISTORY WHERE HISTORY_ID = '" & CleanUpSQLForMySQL(strHistoryID, False) & "' "
 
             blnExecuted = ExecuteMySQLStatement(strSQL, DatabaseConnection, "")
+            If Not blnExecuted Then blnAllExecuted = False
 
         Next
-        Me.pnlInformation.Text = "Deletion complete"
+        If blnAllExecuted Then
+            Me.pnlInformation.Text = "Deletion complete"
+        Else
+            Me.pnlInformation.Text = "Deletion failed for one or more histories"
+        End If
         Call PopulateCompHistoryListBox(txtCompanyID.Text)
 
         Exit Sub
