@@ -94,9 +94,14 @@ End Sub
             blnOK = ExecuteMySQLStatement(strSQLCmd, DatabaseConnection, "")
             LastSQLCommand = strSQLCmd
             objListViewItem = lvwDocuments.SelectedItems(intCount)
-            ' An exception from the file delete jumps to the handler, so later selected documents
-            ' and the reload are skipped.
-            File.Delete(objListViewItem.SubItems(2).Text)
+            ' The file is removed only when its row was deleted. A failed file delete is reported
+            ' and the loop carries on, so later selected documents and the reload still run.
+            If blnOK Then
+                On Error Resume Next
+                File.Delete(objListViewItem.SubItems(2).Text)
+                If Err.Number <> 0 Then SBSErrorHandling("frmCRMCompany.vb", "DeleteDocuments", Err.Number, Err.Source, Err.Description, "", "")
+                On Error GoTo DeleteDocuments_Error
+            End If
         Next
         PopulateDocumentListBox(txtCompanyID.Text)
 
