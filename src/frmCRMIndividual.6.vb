@@ -193,6 +193,7 @@ ErrorHandler:
             .FormMode = FormMode
             .ShowDialog()
         End With
+        DocumentDialog.Dispose()
 
         ' The list is rebuilt after the dialog closes so that any changes made in it are shown.
         PopulateDocumentListBox(txtCustomerID.Text)
@@ -566,7 +567,7 @@ ErrorHandler:
             End If
         End If
 
-        NewDialogBox.Close()
+        NewDialogBox.Dispose()
         NewDialogBox = Nothing
 
         Exit Sub
