@@ -231,14 +231,18 @@ DisplayFrmCRMIndividError:
 
 
         ' blnInsert chooses between insert and update. A confirmation only appears on a True
-        ' result, but the return to browse mode below happens either way.
+        ' result, and only then does the form return to browse mode below.
         If blnInsert Then
             If InsertNewCustomerData(Me, strCustomerID) Then
                 MsgBox("The record was successfully inserted", MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Successful insertion")
+            Else
+                Exit Sub
             End If
         Else ' update the record
             If UpdateCustomerData(Me) Then
                 MsgBox("The record was successfully updated", MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Successful update")
+            Else
+                Exit Sub
             End If
         End If
 
@@ -356,9 +360,9 @@ DisplayFrmCRMIndividError:
         txtPostCode.Text = DBNullToString(drData("POSTCODE"), False)
         cboCountry.Text = DBNullToString(drData("COUNTRY"), False)
         txtEMail.Text = DBNullToString(drData("E_MAIL"), False)
-        ' A null date of birth falls back to the time-only literal #12:00:00 AM#, which in VB
-        ' means midnight on the first day of year 1.
-        dtpDateOfBirth.Value = DBNullToDate(drData("DOB"), #12:00:00 AM#)
+        ' A null date of birth falls back to the picker's own minimum date, which it can always
+        ' show.
+        dtpDateOfBirth.Value = DBNullToDate(drData("DOB"), dtpDateOfBirth.MinDate)
         ' A null sales value shows as zero in the money format.
         txtTotalSale.Text = Format(DBNullToSingle(drData("SALES_VALUE"), 0), SBS_DEF_MONEY_FORMAT)
         txtRemarks.Text = DBNullToString(drData("REMARKS"), False)
