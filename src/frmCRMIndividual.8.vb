@@ -81,9 +81,9 @@ PROC_ERR:
         'DELETING EXTRA INFORMATION, HISTORY AND DOCUMENTS
         pnlInformation.Text = "Deleting other information pertaining to this record.."
 
-        ' blnMoveNext is overwritten here, so the message below reports only the result of this
-        ' call, not that of DeleteCustomerData.
-        blnMoveNext = DeleteDocumentFolder(SBS_CRM_INDIVIDUAL_TABLE_NAME, "CUSTOMER_ID", txtCustomerID.Text, "", "")
+        ' The documents are deleted only when DeleteCustomerData succeeded, so the message below
+        ' reports success only when both calls succeeded.
+        If blnMoveNext Then blnMoveNext = DeleteDocumentFolder(SBS_CRM_INDIVIDUAL_TABLE_NAME, "CUSTOMER_ID", txtCustomerID.Text, "", "")
 
         If blnMoveNext = True Then
             pnlInformation.Text = "Record was deleted"
@@ -143,6 +143,7 @@ PROC_ERR:
         On Error GoTo PROC_ERR
 
         Dim intCurRowPointer As Integer
+        Dim X As Integer
         Dim blnNavigated As Boolean
 
         Call CheckForChanges()
@@ -154,6 +155,12 @@ PROC_ERR:
             ' Copied to a local first because CurrentRowPointer is also passed as the output
             ' argument that NavigateToRecordNumber fills.
             intCurRowPointer = CurrentRowPointer
+            For X = 0 To CurrentDataSet.Tables(0).Rows.Count - 1
+                If DBNullToString(CurrentDataSet.Tables(0).Rows(X).Item("CUSTOMER_ID"), False) = txtCustomerID.Text Then
+                    intCurRowPointer = X
+                    Exit For
+                End If
+            Next
             blnNavigated = NavigateToRecordNumber(intCurRowPointer, CurrentDataSet, CurrentDataRow, CurrentRowPointer)
 
             blnNavigated = PopulateScreen(CurrentDataRow)
@@ -362,7 +369,7 @@ PROC_ERR:
             ' SubItems(2) is DOCUMENT_PATH because PopulateDocumentListBox adds DOCUMENT_TYPE as
             ' the item text, then the name, then the path. Changing that column order makes this
             ' line use a different string as the file path.
-            System.IO.File.Delete(lstTempItem.SubItems(2).Text)
+            If blnMoveNext Then System.IO.File.Delete(lstTempItem.SubItems(2).Text)
         Next
 
         PopulateDocumentListBox(txtCustomerID.Text)
@@ -475,9 +482,13 @@ PROC_ERR:
 
             ' An empty clause means the dialog closed without a search, so the current data stays
             ' as it is.
-            If Trim(frmDlgSearch.SQLSearchClause) = "" Then Exit Sub
+            If Trim(frmDlgSearch.SQLSearchClause) = "" Then
+                frmDlgSearch.Dispose()
+                Exit Sub
+            End If
             strWhere = frmDlgSearch.SQLSearchClause
 
+            frmDlgSearch.Dispose()
             frmDlgSearch = Nothing
         Else
             strWhere = BuildEasySearchWhereSQL(Me)
