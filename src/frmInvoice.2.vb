@@ -894,7 +894,7 @@ Partial Public Class frmInvoice
         'mnuPaste
         '
         Me.mnuPaste.Index = 5
-        Me.mnuPaste.Shortcut = System.Windows.Forms.Shortcut.CtrlP
+        Me.mnuPaste.Shortcut = System.Windows.Forms.Shortcut.CtrlV
         Me.mnuPaste.Text = "&Paste"
         '
         'mnuSeparator22
