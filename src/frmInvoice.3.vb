@@ -487,8 +487,9 @@ RemoveDetailsErr:
                 cmdViewReport.Enabled = False
                 HasBeenChanged = True
             Else
-                ' Declining clears the changed flag, which also disables the save controls.
-                HasBeenChanged = False
+                ' Declining puts the status back to current and leaves the changed flag and the
+                ' save controls as they were.
+                rbCurrent.Checked = True
             End If
 
         End If
