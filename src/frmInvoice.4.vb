@@ -254,11 +254,13 @@ ErrorHandler:
         End If
 
         dlgTableView.Close()
+        dlgTableView.Dispose()
         dlgTableView = Nothing
 
         Exit Sub
 ErrorHandler:
         Call SBSErrorHandling("frmInvoice.vb", "mnuTableView_Click", Err.Number, Err.Source, Err.Description, "", "")
+        If dlgTableView IsNot Nothing Then dlgTableView.Dispose()
     End Sub
 
     Private Sub mnuFindRecord_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFindRecord.Click
@@ -536,10 +538,12 @@ ErrorHandler:
         ' The owner is set so the export dialog stays tied to this form.
         dlgExportData.Owner = Me
         dlgExportData.ShowDialog()
+        dlgExportData.Dispose()
 
         Exit Sub
 ErrorHandler:
         Call SBSErrorHandling("frmInvoice.vb", "mnuExportData_Click", Err.Number, Err.Source, Err.Description, "", "")
+        If dlgExportData IsNot Nothing Then dlgExportData.Dispose()
 
     End Sub
 
