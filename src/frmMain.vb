@@ -134,9 +134,8 @@ ErrorHandler:
 
         On Error GoTo ErrorHandler
         ' Closing the connection affects every open module form, since each one was given this
-        ' same connection object. If Close raises, for example when the connection is Nothing
-        ' after a failed start-up, Me.Close is skipped.
-        cnDBConnection.Close()
+        ' same connection object. If Close raises, Me.Close is skipped.
+        If Not cnDBConnection Is Nothing Then cnDBConnection.Close()
         cnDBConnection = Nothing
         Me.Close()
 
@@ -300,8 +299,8 @@ ErrorHandler:
 
     ''' <summary>
     ''' Called from the constructor, after InitializeComponent, because it writes to controls. Any
-    ''' raised error jumps to the handler and skips every later step, including closing the splash
-    ''' and reading the rest of the settings.
+    ''' raised error jumps to the handler, which closes the splash, and skips every later step,
+    ''' including reading the rest of the settings.
     ''' </summary>
     Private Sub InitialiseSystem()
         'Initialise the variables
@@ -335,8 +334,9 @@ ErrorHandler:
         frmSplash.CurrentInformation = "Database settings loaded.."
         frmSplash.Refresh()
 
-        ' CInt raises on a non-numeric setting. intSysEventTimer then stays 0 and the rest of
-        ' start-up is skipped.
+        ' CInt raises on a non-numeric setting. intSysEventTimer then keeps the default and the
+        ' rest of start-up is skipped.
+        intSysEventTimer = CInt(SBS_DEF_SYSTEM_EVENT_TIMER)
         intSysEventTimer = CInt(Trim(ReadSettingsInXML("Settings", "SysEventTimer", Application.StartupPath & "\" & SBS_INI_XML_FILENAME, _
                                                 SBS_DEF_SYSTEM_EVENT_TIMER, False)))
 
@@ -426,6 +426,7 @@ ErrorHandler:
 
         Exit Sub
 ErrorHandler:
+        If Not frmSplash Is Nothing Then frmSplash.Close()
         SBSErrorHandling("frmMain.vb", "InitialiseSystem", Err.Number, Err.Source, Err.Description, "", "")
     End Sub
     ''' <summary>
