@@ -28,9 +28,9 @@ Partial Public Class frmPersonnel
         ' The Boolean result is not used; whether there is anything to show is decided by
         ' RowCount.
         Answer = RetrieveMySQLData(SQLStr, DatabaseConnection, Datas, RowCount, 0, "")
+        cboSuburb.Items.Clear()
         If RowCount > 0 Then
             'Populate the suburbs combobox
-            cboSuburb.Items.Clear()
             ' Blank suburb names are skipped so the combo box holds only selectable entries.
             For RowIndex = 0 To Datas.Tables(0).Rows.Count - 1
                 DataRow = Datas.Tables(0).Rows(RowIndex)
