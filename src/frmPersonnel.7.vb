@@ -358,8 +358,8 @@ ErrHandler:
         cboCity.Text = DBNullToString(drData("CITY"), False)
 		
         cboDepartment.Text = DBNullToString(drData("DEPARTMENT"), False)
-		dtpDateOfBirth.Value = DBNullToDate(drData("DOB"), #12:00:00 AM#)
-		dtpStartDate.Value = DBNullToDate(drData("START_DATE"), #12:00:00 AM#)
+		dtpDateOfBirth.Value = DBNullToDate(drData("DOB"), Now)
+		dtpStartDate.Value = DBNullToDate(drData("START_DATE"), Now)
 		
 		txtUsername.Text = DBNullToString(drData("USERNAME"), False)
 		
