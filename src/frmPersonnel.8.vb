@@ -29,10 +29,12 @@ Partial Public Class frmPersonnel
             dlgSearchForm.TableName = SBS_PERSONNEL_TABLE_NAME
             dlgSearchForm.ShowDialog()
             If Trim(dlgSearchForm.SQLSearchClause) = "" Then   'User pressed CANCEL (closed dialog); leave the search and return to browse
+                dlgSearchForm.Dispose()
                 Exit Sub
             Else
                 strSearchSQL = dlgSearchForm.SQLSearchClause
             End If
+            dlgSearchForm.Dispose()
             dlgSearchForm = Nothing
         Else
             strSearchSQL = BuildEasySearchWhereSQL(Me)      'Perform Simple Search
@@ -249,7 +251,7 @@ ErrorHandler:
             Exit Sub
         End If
         blnResult = DeletePersonnelData(Me)
-        blnResult = DeleteDocumentFolder(SBS_PERSONNEL_TABLE_NAME, "PERSONNEL_ID", txtPersonnelID.Text, "", "")    'Delete the document folder and its contents
+        If blnResult = True Then DeleteDocumentFolder(SBS_PERSONNEL_TABLE_NAME, "PERSONNEL_ID", txtPersonnelID.Text, "", "") 'Delete the document folder and its contents
         If blnResult = True Then
             MsgBox("Record was deleted", MsgBoxStyle.Information, "Record deleted")
         Else
