@@ -103,6 +103,7 @@ ErrorHandler:
 
         Dim strSQLStmt As String, strItemIDs As String
         Dim blnFlag As Boolean
+        Dim blnAllDeleted As Boolean = True
 
         ' With nothing selected this returns at once, without asking and without a message.
         If lvwXtraInfo.SelectedItems.Count < 1 Then Exit Sub
@@ -117,9 +118,10 @@ ErrorHandler:
             strItemIDs = lvwXtraInfo.SelectedItems.Item(intCounter).Tag
             strSQLStmt = "DELETE FROM EXTRA_INFO WHERE EXTRA_INFO_ID = '" & MySqlHelper.EscapeString(If(strItemIDs, "")) & "' "
             blnFlag = ExecuteMySQLStatement(strSQLStmt, DatabaseConnection, "")
+            If Not blnFlag Then blnAllDeleted = False
         Next
 
-        pnlInformation.Text = "Deletion complete"
+        pnlInformation.Text = If(blnAllDeleted, "Deletion complete", "Deletion failed for one or more entries")
 
         PopulateXtraInfoListview(txtPersonnelID.Text)
 
@@ -247,7 +249,7 @@ ErrorHandler:
                     itmX.SubItems.Add(DBNullToString(.Item("RENEW_DATE"), False))
 
                     'Check whether list has expired or it is still valid
-                    If Now > CDate(DBNullToString(.Item("RENEW_DATE"), False)) And CBool(DBNullToString(.Item("RENEWABLE"), False)) Then
+                    If CBool(DBNullToString(.Item("RENEWABLE"), False)) AndAlso Now > CDate(DBNullToString(.Item("RENEW_DATE"), False)) Then
                         itmX.SubItems.Add("EXPIRED")
                     Else
                         itmX.SubItems.Add("VALID")
