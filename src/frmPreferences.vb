@@ -67,6 +67,7 @@ L0:     SBSErrorHandling("frmPreferences.vb", "cmdSave_Click", Err.Number, Err.S
             txtmySQLInfo.Text = "[Current Connection Timeout : " & _
                                 cnSBSDB.ConnectionTimeout & " sec(s)]" & _
                                 " [Server Version : " & cnSBSDB.ServerVersion & "] "
+            cnSBSDB.Close()
         Else
             MsgBox("Cannot connect to server " & txtmySQLServer.Text, vbOKOnly + vbCritical, "Cannot connect to server")
             Exit Sub
@@ -108,7 +109,7 @@ L0:     SBSErrorHandling("frmPreferences.vb", "panROBox_DoubleClick", Err.Number
         strPrevPath = txtDocRootPath.Text
         fldDocRootBrowse.Description = "Please select the root folder for document storage "
         fldDocRootBrowse.SelectedPath = strPrevPath
-        fldDocRootBrowse.ShowDialog()
+        If fldDocRootBrowse.ShowDialog() <> DialogResult.OK Then Exit Sub
         txtDocRootPath.Text = fldDocRootBrowse.SelectedPath
 
         ' If target folder is different from previous and folders are to be
@@ -121,7 +122,11 @@ L0:     SBSErrorHandling("frmPreferences.vb", "panROBox_DoubleClick", Err.Number
             dlgAppMsg.Show()
             blnRes = RecreateRootDocStructure(txtDocRootPath.Text)
             dlgAppMsg.Close()
-            blnRes = SaveSettingsInXML("Settings", "Document Root Path", txtDocRootPath.Text, Application.StartupPath & "\" & SBS_INI_XML_FILENAME)
+            If blnRes Then
+                blnRes = SaveSettingsInXML("Settings", "Document Root Path", txtDocRootPath.Text, Application.StartupPath & "\" & SBS_INI_XML_FILENAME)
+            Else
+                txtDocRootPath.Text = strPrevPath
+            End If
 
         End If
 
@@ -179,8 +184,9 @@ L0:     SBSErrorHandling("frmPreferences.vb", "lstModules_SelectedIndexChanged",
             dlgOpenExtApp.CheckPathExists = True
             dlgOpenExtApp.Multiselect = False
             dlgOpenExtApp.Title = "Please choose the path for application " & lstExtApp.Items(lstExtApp.SelectedIndex)
-            dlgOpenExtApp.ShowDialog()
-            txtExtAppPath.Text = dlgOpenExtApp.FileName
+            If dlgOpenExtApp.ShowDialog() = DialogResult.OK Then
+                txtExtAppPath.Text = dlgOpenExtApp.FileName
+            End If
         End If
         Exit Sub
 L0:     SBSErrorHandling("frmPreferences.vb", "cmdBrowseExtApp_Click", Err.Number, Err.Source, Err.Description, "", "")
@@ -274,6 +280,7 @@ L0:     SBSErrorHandling("frmPreferences.vb", "InitialiseForm", Err.Number, Err.
 
     Private Sub SaveSettingToINIXML(ByVal strCompleteFilename As String)
         Dim blnST As Boolean
+        Dim exSave As Exception
 
         On Error GoTo L0
 
@@ -327,7 +334,9 @@ L0:     SBSErrorHandling("frmPreferences.vb", "InitialiseForm", Err.Number, Err.
             blnST = SaveSettingsInXML("ExternalApps", strAppName & "_PATH", Trim(txtExtAppPath.Text), strCompleteFilename)
         End If
         Exit Sub
-L0:     SBSErrorHandling("frmPreferences.vb", "SaveSettingToINIXML", Err.Number, Err.Source, Err.Description, "", "")
+L0:     exSave = Err.GetException()
+        SBSErrorHandling("frmPreferences.vb", "SaveSettingToINIXML", Err.Number, Err.Source, Err.Description, "", "")
+        Throw exSave
     End Sub
 
     Private Sub LoadSettingFromINIXML(ByVal strCompleteFilename As String)
