@@ -561,7 +561,7 @@ ERROR_HANDLER:
         dlgOpenFile.Filter = "All files (*.*)|*.*"
         dlgOpenFile.Title = "Attach a product literature"
         dlgOpenFile.Multiselect = False
-        dlgOpenFile.ShowDialog()
+        If dlgOpenFile.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         ' Setting the text raises txtProdLitPath_TextChanged, which flags the record as changed
         ' only in Update or New mode.
