@@ -183,12 +183,12 @@ ErrorHandler:
 
             ' The margin percentage is measured against cost, not against price. A rate of 50 on a
             ' cost of 40 gives a margin of 10 (25%).
-            sngProductMarginPerc = sngProductMarginAmt / CType(txtCostPrice.Text, Single) * 100
+            If CType(txtCostPrice.Text, Single) <> 0 Then sngProductMarginPerc = sngProductMarginAmt / CType(txtCostPrice.Text, Single) * 100
 
             ' Both the amount and the cost are scaled by the same (1 + sngGSTRate), so this
             ' percentage equals the ex-GST one. With a rate of 0.1, a margin of 10 on a cost of 40
             ' gives 11 / 44, which is 25% either way.
-            sngProductMarginPercwGST = sngProductMarginAmtwGST / (CType(txtCostPrice.Text, Single) * (1 + sngGSTRate)) * 100
+            If CType(txtCostPrice.Text, Single) <> 0 Then sngProductMarginPercwGST = sngProductMarginAmtwGST / (CType(txtCostPrice.Text, Single) * (1 + sngGSTRate)) * 100
 
 
             txtMargin.Text = Format(sngProductMarginAmt, SBS_DEF_MONEY_FORMAT) & " (" & Format(sngProductMarginPerc, SBS_DEF_NUMERIC_FORMAT) & "%)"
@@ -204,9 +204,9 @@ ErrorHandler:
 
             ' This divides by the stored COST_PRICE value, while the other margin figures divide
             ' by the formatted cost text.
-            sngProductMarginPerc = sngProductMarginAmt / DBNullToSingle(drData("COST_PRICE"), 0.0F) * 100
+            If DBNullToSingle(drData("COST_PRICE"), 0.0F) <> 0 Then sngProductMarginPerc = sngProductMarginAmt / DBNullToSingle(drData("COST_PRICE"), 0.0F) * 100
 
-            sngProductMarginPercwGST = sngProductMarginAmtwGST / (CType(txtCostPrice.Text, Single) * (1 + sngGSTRate)) * 100
+            If CType(txtCostPrice.Text, Single) <> 0 Then sngProductMarginPercwGST = sngProductMarginAmtwGST / (CType(txtCostPrice.Text, Single) * (1 + sngGSTRate)) * 100
 
             txtMargin.Text = Format(sngProductMarginAmt, SBS_DEF_MONEY_FORMAT) & " (" & Format(sngProductMarginPerc, SBS_DEF_NUMERIC_FORMAT) & "%)"
             txtMarginwGST.Text = Format(sngProductMarginAmtwGST, SBS_DEF_MONEY_FORMAT) & " (" & Format(sngProductMarginPercwGST, SBS_DEF_NUMERIC_FORMAT) & "%)"
@@ -327,7 +327,7 @@ ErrorHandler:
 
         ' The image is disposed first because Image.FromFile keeps its file locked until the Image
         ' is disposed.
-        If Not IsNothing(picProdImage.Image) Then
+        If retval AndAlso Not IsNothing(picProdImage.Image) Then
             picProdImage.Image.Dispose()
             picProdImage.Image = Nothing
             ' When an image is shown, retval holds the DeleteProductImage result in place of the
