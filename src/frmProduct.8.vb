@@ -127,11 +127,13 @@ ErrHandler:
                 ' A blank clause means the search dialog was cancelled, and the current dataset
                 ' and position stay as they were.
                 If Trim(.SQLSearchClause) = "" Then
+                    .Dispose()
                     Exit Sub
                 Else
                     strSearchDataSource = .SQLSearchClause
                 End If
             End With
+            fmSearchForm.Dispose()
             fmSearchForm = Nothing
         Else
             '  easy search
