@@ -603,8 +603,8 @@ ErrorHandler:
                 'set flag for changed
                 Me.HasBeenChanged = True
             Else
-                'cancel has been changed flag
-                Me.HasBeenChanged = False
+                'put the status back to current, keeping any earlier unsaved changes
+                rbCurrent.Checked = True
             End If
         End If
 
