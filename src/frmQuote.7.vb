@@ -61,7 +61,7 @@ Partial Public Class frmQuote
 PopulateWithContactID_Error:
 
         ' A form Name of "frmQuote" gives the module name "FRMQUOTE".
-        Call SBSErrorHandling(Replace(UCase(Me.Name & ".vb"), ".VB", ""), "PopulateWithCompCustID", Err.Number, Err.Source, Err.Description)
+        Call SBSErrorHandling(Replace(UCase(Me.Name & ".vb"), ".VB", ""), "PopulateWithContactID", Err.Number, Err.Source, Err.Description)
         Exit Sub
     End Sub
 End Class
