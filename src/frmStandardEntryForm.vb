@@ -164,7 +164,10 @@ Public Class frmStandardEntryForm
                 ' the details of navigation is managed by methods specific to the referencing code
             Case Else
                 ' Any button whose Text matches none of the cases above ends up here.
-                MsgBox("Unknown button was clicked", MsgBoxStyle.Information, "unknown button")
+                ' Delete and refresh are handled by methods specific to the referencing code.
+                If Not (e.Button Is tbbDeleteRecord OrElse e.Button Is tbbRefresh) Then
+                    MsgBox("Unknown button was clicked", MsgBoxStyle.Information, "unknown button")
+                End If
         End Select
         Exit Sub
 ErrorHandler:
@@ -175,8 +178,8 @@ ErrorHandler:
 #End Region
 #Region "Class Methods"
     ''' <summary>
-    ''' Update mode does not touch mnuDeleteRecord or mnuSearch, so they keep whatever the previous
-    ''' mode set. Coming from new mode they stay disabled.
+    ''' Update mode does not touch mnuSearch, so it keeps whatever the previous
+    ''' mode set. Coming from new mode it stays disabled.
     ''' </summary>
     Private Sub ChangeFormMode(ByVal strMode As String)
         ' handles the change of navigation bar for the form, enabling or disabling the
@@ -197,6 +200,7 @@ ErrorHandler:
             Case SBS_FORM_MODE_UPDATE
                 ' if form is in update mode, the new, save, refresh and delete options are enabled.
                 tbbDeleteRecord.Enabled = True
+                mnuDeleteRecord.Enabled = True
                 tbbRefresh.Enabled = True
                 tbbSaveRecord.Enabled = True
                 mnuSaveRecord.Enabled = True
