@@ -113,12 +113,18 @@ ErrorHandler:
         objShell.WaitForExit()
 
         'Return the value after the equals sign
-        GetMACFromIPWithNBSTAT = Right(strReturnString, Len(strReturnString) - InStr(1, strReturnString, "=")).Trim
+        If strReturnString Is Nothing Then
+            GetMACFromIPWithNBSTAT = "ERR"
+        Else
+            GetMACFromIPWithNBSTAT = Right(strReturnString, Len(strReturnString) - InStr(1, strReturnString, "=")).Trim
+        End If
+        objShell.Dispose()
 
         Exit Function
 
 ErrorHandler:
         GenericErrorHandler("modNetworkFunctions.vb", "GetMACFromIPWithNBSTAT", Err.Number, Err.Source, Err.Description, "", "")
+        If objShell IsNot Nothing Then objShell.Dispose()
         GetMACFromIPWithNBSTAT = "ERR"
     End Function
 
