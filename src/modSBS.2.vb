@@ -74,7 +74,7 @@ UpdateDocuments_Error:
         Dim RootDocStructFolder As DirectoryInfo
         Dim strRootFolderVar As String
         strRootFolderVar = strRootFolder
-        If Mid(strRootFolder, Len(strRootFolder) - 1) = "\" Then
+        If Right(strRootFolder, 1) = "\" Then
             strRootFolderVar = Mid(strRootFolder, 1, Len(strRootFolder) - 1)
         End If
 
@@ -135,6 +135,7 @@ RecreateRootDocStructure_Error:
 
         Next i
 
+        DeleteCompanyContacts = True
         Exit Function
 
 DeleteCompanyContacts_Error:
@@ -401,6 +402,7 @@ DeleteXtraInfo_Error:
         bSuccess = ExecuteMySQLStatement(strSQL, frmTarget.DatabaseConnection, "")
         frmTarget.LastSQLCommand = strSQL
 
+        DeleteCustomerData = bSuccess
         Exit Function
 
 DeleteCustomerData_Error:
