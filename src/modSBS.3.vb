@@ -268,7 +268,7 @@ ErrHandler:
 		blnExecute = ExecuteMySQLStatement(strSQL, frmTarget.DatabaseConnection, "")
 		
 		' The copy gets fresh creation and modified times but keeps the source's MODIFIED_BY.
-		strSQL = "INSERT INTO QUOTE (QUOTE_ID, QUOTE_VERSION, QUOTE_STATUS, INVOICE_ID, QUOTE_DATE, CUSTOMER_NAME, ABN_ACN_NUMBER, CUSTOMER_ADDRESS, CONTACT_DETAILS, REPORT_TEMPLATE, CUST_TYPE, REMARKS, CREATION_DATE, MODIFIED_TIME, MODIFIED_BY) " & "SELECT QUOTE_ID, " & CStr(intVersion) & ", '" & SBS_QUOTE_STATUS_CURRENT & "', INVOICE_ID, QUOTE_DATE, CUSTOMER_NAME, ABN_ACN_NUMBER, CUSTOMER_ADDRESS, CONTACT_DETAILS, REPORT_TEMPLATE, CUST_TYPE, REMARKS, NOW(), NOW(), MODIFIED_BY " & "FROM QUOTE " & "WHERE QUOTE_ID = '" & MySqlHelper.EscapeString(frmTarget.txtQuoteID.Text) & "' AND QUOTE_VERSION = " & CStr(CInt(frmTarget.txtQuoteVersion.Text))
+		strSQL = "INSERT INTO QUOTE (QUOTE_ID, QUOTE_VERSION, QUOTE_STATUS, INVOICE_ID, QUOTE_DATE, CUSTOMER_NAME, ABN_ACN_NUMBER, CUSTOMER_ADDRESS, CONTACT_DETAILS, REPORT_TEMPLATE, CUST_TYPE, REMARKS, CREATION_DATE, MODIFIED_TIME, MODIFIED_BY, CONTACT_NAME) " & "SELECT QUOTE_ID, " & CStr(intVersion) & ", '" & SBS_QUOTE_STATUS_CURRENT & "', INVOICE_ID, QUOTE_DATE, CUSTOMER_NAME, ABN_ACN_NUMBER, CUSTOMER_ADDRESS, CONTACT_DETAILS, REPORT_TEMPLATE, CUST_TYPE, REMARKS, NOW(), NOW(), MODIFIED_BY, CONTACT_NAME " & "FROM QUOTE " & "WHERE QUOTE_ID = '" & MySqlHelper.EscapeString(frmTarget.txtQuoteID.Text) & "' AND QUOTE_VERSION = " & CStr(CInt(frmTarget.txtQuoteVersion.Text))
 		blnExecute = ExecuteMySQLStatement(strSQL, frmTarget.DatabaseConnection, "")
 		
 		' Line numbers are copied unchanged, so the new version keeps the order and any gaps of
