@@ -35,14 +35,17 @@ Partial Module modSBS
             SQL = "UPDATE QUOTE_DETAILS SET QUOTE_LINE_NO = " & SBS_TEMP_SWAP_ROW_NUMBER & _
                   " WHERE QUOTE_LINE_NO = " & lngNewLineNo & " AND QUOTE_ID = '" & strQuoteInvoiceID & "' AND QUOTE_VERSION = " & intQuoteInvoiceVersion
             blnOK = ExecuteMySQLStatement(SQL, cnDBConnection)
+            If Not blnOK Then Return False
 
             SQL = "UPDATE QUOTE_DETAILS SET QUOTE_LINE_NO = " & lngNewLineNo & " WHERE QUOTE_LINE_NO = " & intLineNo & _
                   " AND QUOTE_ID = '" & strQuoteInvoiceID & "' AND QUOTE_VERSION = " & intQuoteInvoiceVersion
             blnOK = ExecuteMySQLStatement(SQL, cnDBConnection)
+            If Not blnOK Then Return False
 
             SQL = "UPDATE QUOTE_DETAILS SET QUOTE_LINE_NO = " & intLineNo & " WHERE QUOTE_LINE_NO = " & SBS_TEMP_SWAP_ROW_NUMBER & _
                   " AND QUOTE_ID = '" & strQuoteInvoiceID & "' AND QUOTE_VERSION = " & intQuoteInvoiceVersion
             blnOK = ExecuteMySQLStatement(SQL, cnDBConnection)
+            If Not blnOK Then Return False
 
         Else
 
@@ -50,14 +53,17 @@ Partial Module modSBS
             SQL = "UPDATE INVOICE_DETAILS SET INVOICE_LINE_NO = " & SBS_TEMP_SWAP_ROW_NUMBER & _
                   " WHERE INVOICE_LINE_NO = " & lngNewLineNo & " AND INVOICE_ID = '" & strQuoteInvoiceID & "' AND INVOICE_VERSION = " & intQuoteInvoiceVersion
             blnOK = ExecuteMySQLStatement(SQL, cnDBConnection)
+            If Not blnOK Then Return False
 
             SQL = "UPDATE INVOICE_DETAILS SET INVOICE_LINE_NO = " & lngNewLineNo & " WHERE INVOICE_LINE_NO = " & intLineNo & _
                   " AND INVOICE_ID = '" & strQuoteInvoiceID & "' AND INVOICE_VERSION = " & intQuoteInvoiceVersion
             blnOK = ExecuteMySQLStatement(SQL, cnDBConnection)
+            If Not blnOK Then Return False
 
             SQL = "UPDATE INVOICE_DETAILS SET INVOICE_LINE_NO = " & intLineNo & " WHERE INVOICE_LINE_NO = " & SBS_TEMP_SWAP_ROW_NUMBER & _
                   " AND INVOICE_ID = '" & strQuoteInvoiceID & "' AND INVOICE_VERSION = " & intQuoteInvoiceVersion
             blnOK = ExecuteMySQLStatement(SQL, cnDBConnection)
+            If Not blnOK Then Return False
 
         End If
 
@@ -93,6 +99,7 @@ ErrorHandler:
                       "CUST_TYPE, '', NOW(), NOW(), '' " & _
                       "FROM QUOTE WHERE QUOTE_ID = '" & strQuoteID & "' AND QUOTE_VERSION = " & intQuoteVersion
         blnOK = ExecuteMySQLStatement(SQL, cnDBConnection)
+        If Not blnOK Then Return False
         strNewInvoiceID = strNewProjectID
 
         SQL = "UPDATE QUOTE SET INVOICE_ID = '" & strNewProjectID & "' " & _
@@ -105,6 +112,7 @@ ErrorHandler:
               "FROM QUOTE_DETAILS " & _
               "WHERE QUOTE_ID = '" & strQuoteID & "' AND QUOTE_VERSION = " & intQuoteVersion
         blnOK = ExecuteMySQLStatement(SQL, cnDBConnection)
+        If Not blnOK Then Return False
 
         Return True
 
@@ -186,7 +194,7 @@ ErrorHandler:
                "','" & CleanUpSQLForMySQL(frmTarget.cboContacts.Text) & "') "
         blnOK = ExecuteMySQLStatement(SQL, frmTarget.DatabaseConnection)
 
-        InsertNewInvoiceData = True
+        InsertNewInvoiceData = blnOK
         frmTarget.LastSQLCommand = SQL
 
         Exit Function
@@ -229,7 +237,7 @@ ErrorHandler:
         SQL = SQL & "WHERE INVOICE_ID = '" & CleanUpSQLForMySQL(frmTarget.txtInvoiceID.Text) & "' AND INVOICE_VERSION = " & CInt(frmTarget.txtInvoiceVersion.Text)
         blnOK = ExecuteMySQLStatement(SQL, frmTarget.DatabaseConnection)
 
-        UpdateInvoiceData = True
+        UpdateInvoiceData = blnOK
         frmTarget.LastSQLCommand = SQL
 
         Exit Function
@@ -247,6 +255,7 @@ ErrorHandler:
 
         SQL = "DELETE FROM INVOICE WHERE INVOICE_ID = '" & CleanUpSQLForMySQL(frmTarget.txtInvoiceID.Text) & "' AND INVOICE_VERSION = " & CInt(frmTarget.txtInvoiceVersion.Text)
         blnOK = ExecuteMySQLStatement(SQL, frmTarget.DatabaseConnection)
+        If Not blnOK Then Return False
 
         'Also delete all Invoice details
         SQL = "DELETE FROM INVOICE_DETAILS WHERE INVOICE_ID = '" & CleanUpSQLForMySQL(frmTarget.txtInvoiceID.Text) & "' AND INVOICE_VERSION = " & CInt(frmTarget.txtInvoiceVersion.Text)
