@@ -55,6 +55,7 @@ Partial Module modSBS
         strUpdateSQL = "UPDATE INVOICE SET INVOICE_STATUS = '" & SBS_INVOICE_STATUS_OBSOLETE & "' " & _
                         "WHERE INVOICE_ID = '" & CleanUpSQLForMySQL(frmTarget.txtInvoiceID.Text, False) & "' "
         bSuccess = ExecuteMySQLStatement(strUpdateSQL, frmTarget.DatabaseConnection, "")
+        If Not bSuccess Then Return False
 
         '3. add a new row in both invoice header and detail files
         strInsertSQL = "INSERT INTO INVOICE (INVOICE_ID, INVOICE_VERSION, INVOICE_STATUS, INVOICE_DATE, " & _
@@ -68,6 +69,7 @@ Partial Module modSBS
                        "FROM INVOICE WHERE INVOICE_ID = '" & CleanUpSQLForMySQL(frmTarget.txtInvoiceID.Text, False) & "' " & _
                        "AND INVOICE_VERSION = " & Val(frmTarget.txtInvoiceVersion.Text)
         bSuccess = ExecuteMySQLStatement(strInsertSQL, frmTarget.DatabaseConnection, "")
+        If Not bSuccess Then Return False
 
         ' Detail lines keep their INVOICE_LINE_NO under the new version. The source version's
         ' lines stay as they are.
@@ -80,6 +82,7 @@ Partial Module modSBS
                        "FROM INVOICE_DETAILS WHERE INVOICE_ID = '" & CleanUpSQLForMySQL(frmTarget.txtInvoiceID.Text, False) & "' " & _
                        "AND INVOICE_VERSION = " & Val(frmTarget.txtInvoiceVersion.Text)
         bSuccess = ExecuteMySQLStatement(strInsertSQL, frmTarget.DatabaseConnection, "")
+        If Not bSuccess Then Return False
 
         Return True
 
@@ -362,7 +365,7 @@ ErrorHandler:
                                                 "NOW(), '" & CleanUpSQLForMySQL(dlgTarget.CurrentUserID, False) & "') "
         bSuccess = ExecuteMySQLStatement(strSQLCommand, dlgTarget.DatabaseConnection, "")
 
-        bResult = True
+        bResult = bSuccess
         ' LastSQLCommand is set only when the statement has run without raising an error.
         dlgTarget.LastSQLCommand = strSQLCommand
         Return bResult
@@ -388,7 +391,7 @@ ErrorHandler:
         ' REPORT_ID is only the key of the update, so an ID cannot be renamed this way.
         strUpdateSQL = strUpdateSQL & "WHERE REPORT_ID = '" & CleanUpSQLForMySQL(dlgTarget.txtReportID.Text, False) & "' "
         bSuccess = ExecuteMySQLStatement(strUpdateSQL, dlgTarget.DatabaseConnection, "")
-        bResult = True
+        bResult = bSuccess
         dlgTarget.LastSQLCommand = strUpdateSQL
         Return bResult
 
@@ -406,7 +409,7 @@ ErrorHandler:
         strDeleteSQL = "DELETE FROM REPORT WHERE REPORT_ID = '" & _
                             CleanUpSQLForMySQL(strReportID, False) & "' "
         bSuccess = ExecuteMySQLStatement(strDeleteSQL, cnDBConnection, "")
-        Return True
+        Return bSuccess
 ErrorHandler:
         SBSErrorHandling("modSBS.vb", "DeleteReportData", Err.Number, Err.Source, Err.Description, strDeleteSQL, "")
         Return False
@@ -592,6 +595,7 @@ ErrorHandler:
                     TypeOf ctlCurrent Is TabControl Or _
                     TypeOf ctlCurrent Is TabPage Then
                 strCurrentWhere = BuildEasySearchWhereSQL(ctlCurrent)
+                If Left(strCurrentWhere, 4) = "ERR:" Then Return strCurrentWhere
                 If Trim(strCurrentWhere) <> "" Then
                     If strOverallWhere = "" Then
                         strOverallWhere = strCurrentWhere
