@@ -178,7 +178,7 @@ PopulateComboBoxWithContacts_Error:
             prgIndicator.Minimum = 0
             ' Maximum is the last row index, to match one PerformStep per row. How far each step
             ' moves depends on the bar's Step setting.
-            prgIndicator.Maximum = CType(dsForExport.Tables(0).Rows.Count, Integer) - 1
+            prgIndicator.Maximum = Math.Max(CType(dsForExport.Tables(0).Rows.Count, Integer) - 1, 0)
         End If
         
         For intRowCount = 0 To dsForExport.Tables(0).Rows.Count - 1
@@ -206,6 +206,7 @@ PopulateComboBoxWithContacts_Error:
         
 ExportDataToFile_Error:
         ExportDataToCSVFile = False
+        If Not fExport Is Nothing Then fExport.Close()
         SBSErrorHandling("modSBS.vb", "ExportDataToFile", Err.Number, Err.Source, Err.Description, "", "")
     End Function
 
@@ -245,7 +246,7 @@ ExportDataToFile_Error:
         
         dlgTarget.LastSQLCommand = strSQL
         
-        InsertCompOpportunity = True
+        InsertCompOpportunity = fRet
         dlgTarget.LastSQLCommand = strSQL
         
         Exit Function
@@ -281,7 +282,7 @@ InsertCompOpportunity_Error:
         
         dlgTarget.LastSQLCommand = strSQL
         
-        Return True
+        Return fRet
         
 UpdateInsertCompOpportunity_Error:
         SBSErrorHandling("modSBS.vb", "UpdateCompOpportunity", Err.Number, Err.Source, Err.Description, "", "")
@@ -337,7 +338,7 @@ CheckLookupValues_Error:
         strNewAbsID = GetNewUniqeNumber("PERSONNEL_ABS_ID_COUNTER", frmTarget.DatabaseConnection, 0)
         strAbsPID = GetNewUniqeNumber("PERSONNEL_ABS_ID_COUNTER", frmTarget.DatabaseConnection, 0)
         
-        If strNewPID = "ERR" Then
+        If strNewPID = "ERR" Or strNewAbsID = "ERR" Or strAbsPID = "ERR" Then
             InsertNewPersonnelData = False
             Exit Function
         End If
@@ -380,6 +381,7 @@ CheckLookupValues_Error:
                  modDatabaseFunctions.CleanUpSQLForMySQL(strWorkStatus, False) & "') "
         
         fRet = modDatabaseFunctions.ExecuteMySQLStatement(strSQL, frmTarget.DatabaseConnection, "")
+        If Not fRet Then Return False
         
         ' This runs after the PERSONNEL insert so the PERSONNEL_ID it points to already exists.
         ' Annual leave is written first and sick leave next, both tagged with
@@ -467,7 +469,7 @@ InsertNewPersonnelData_Error:
         
         fRet = modDatabaseFunctions.ExecuteMySQLStatement(strSQL, frmTarget.DatabaseConnection, "")
         
-        UpdatePersonnelData = True
+        UpdatePersonnelData = fRet
         frmTarget.LastSQLCommand = strSQL
         
         Exit Function
