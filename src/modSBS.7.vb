@@ -16,36 +16,43 @@ Partial Module modSBS
         SQLStatement = "DELETE FROM EXTRA_INFO WHERE KEY_FIELDNAME_1 = 'PERSONNEL_ID' AND KEY_FIELDVALUE_1 = '" & CleanUpSQLForMySQL(frmTarget.txtPersonnelID.Text, False) & "' "
         blnResult = ExecuteMySQLStatement(SQLStatement, frmTarget.DatabaseConnection, "")
         frmTarget.LastSQLCommand = SQLStatement
+        If Not blnResult Then Return False
 
         'then delete records added to the 'Documents' section
         SQLStatement = "DELETE FROM DOCUMENTS WHERE KEY_FIELDNAME_1 = 'PERSONNEL_ID' AND KEY_FIELDVALUE_1 = '" & CleanUpSQLForMySQL(frmTarget.txtPersonnelID.Text, False) & "' "
         blnResult = ExecuteMySQLStatement(SQLStatement, frmTarget.DatabaseConnection, "")
         frmTarget.LastSQLCommand = SQLStatement
+        If Not blnResult Then Return False
 
         'then delete history records
         SQLStatement = "DELETE FROM HISTORY WHERE KEY_FIELDNAME_1 = 'PERSONNEL_ID' AND KEY_FIELDVALUE_1 = '" & CleanUpSQLForMySQL(frmTarget.txtPersonnelID.Text, False) & "' "
         blnResult = ExecuteMySQLStatement(SQLStatement, frmTarget.DatabaseConnection, "")
         frmTarget.LastSQLCommand = SQLStatement
+        If Not blnResult Then Return False
 
         'delete now records in the table PERSONNEL_NEXTOFKIN
         SQLStatement = "DELETE FROM PERSONNEL_NEXTOF_KIN WHERE PERSONNEL_ID = '" & CleanUpSQLForMySQL(frmTarget.txtPersonnelID.Text, False) & "' "
         blnResult = ExecuteMySQLStatement(SQLStatement, frmTarget.DatabaseConnection, "")
         frmTarget.LastSQLCommand = SQLStatement
+        If Not blnResult Then Return False
 
         'delete now records in the table PERSONNEL_QUALIFICATION
         SQLStatement = "DELETE FROM PERSONNEL_QUALIFICATION WHERE PERSONNEL_ID = '" & CleanUpSQLForMySQL(frmTarget.txtPersonnelID.Text, False) & "' "
         blnResult = ExecuteMySQLStatement(SQLStatement, frmTarget.DatabaseConnection, "")
         frmTarget.LastSQLCommand = SQLStatement
+        If Not blnResult Then Return False
 
         'delete now records in the table PERSONNEL_ABSENCES
         SQLStatement = "DELETE FROM PERSONNEL_ABSENCES WHERE PERSONNEL_ID = '" & CleanUpSQLForMySQL(frmTarget.txtPersonnelID.Text, False) & "' "
         blnResult = ExecuteMySQLStatement(SQLStatement, frmTarget.DatabaseConnection, "")
         frmTarget.LastSQLCommand = SQLStatement
+        If Not blnResult Then Return False
 
         'Delete the Personnel details
         SQLStatement = "DELETE FROM PERSONNEL WHERE PERSONNEL_ID = '" & CleanUpSQLForMySQL(frmTarget.txtPersonnelID.Text, False) & "' "
         blnResult = ExecuteMySQLStatement(SQLStatement, frmTarget.DatabaseConnection, "")
         frmTarget.LastSQLCommand = SQLStatement
+        If Not blnResult Then Return False
 
         Return True
 
@@ -99,7 +106,7 @@ ErrorHandler:
         blnResult = ExecuteMySQLStatement(SQLStatement, dlgTarget.DatabaseConnection, "")
         dlgTarget.LastSQLCommand = SQLStatement
 
-        InsertNextOfKin = True
+        InsertNextOfKin = blnResult
         dlgTarget.LastSQLCommand = SQLStatement
         Exit Function
 
@@ -182,7 +189,7 @@ ErrorHandler:
         blnResult = ExecuteMySQLStatement(SQLStatement, dlgTarget.DatabaseConnection, "")
         dlgTarget.LastSQLCommand = SQLStatement
 
-        InsertPersonnelQualfData = True
+        InsertPersonnelQualfData = blnResult
         dlgTarget.LastSQLCommand = SQLStatement
         Exit Function
 
@@ -322,7 +329,7 @@ ErrorHandler:
         blnResult = ExecuteMySQLStatement(SQLStatement, dlgTarget.DatabaseConnection, "")
         dlgTarget.LastSQLCommand = SQLStatement
 
-        InsertPAbsenceData = True
+        InsertPAbsenceData = blnResult
         dlgTarget.LastSQLCommand = SQLStatement
         Exit Function
 
@@ -392,8 +399,8 @@ ErrorHandler:
         Result = DaysDiff * RateDays
 
         SQLStatement = "SELECT SUM(ABSENCE_HOURS) TOTAL_HOURS_TAKEN FROM PERSONNEL_ABSENCES " & _
-                       "WHERE PERSONNEL_ID = '" & strPersonnelID & _
-                       "' AND ABSENCE_TYPE = '" & strAbsenceType & "' AND RECORD_FLAG = '" & _
+                       "WHERE PERSONNEL_ID = '" & CleanUpSQLForMySQL(strPersonnelID, False) & _
+                       "' AND ABSENCE_TYPE = '" & CleanUpSQLForMySQL(strAbsenceType, False) & "' AND RECORD_FLAG = '" & _
                        SBS_ABS_RECORD_TAG_RECORD & "' "
 
         strHours = GetSingleDBFieldValue(SQLStatement, "TOTAL_HOURS_TAKEN", cnDBConnection)
