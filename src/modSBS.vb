@@ -225,7 +225,7 @@ DBErrorHandler:
 
         frmTarget.LastSQLCommand = strSQL
 
-        UpdateCompanyData = True
+        UpdateCompanyData = booRetVal
 
         Exit Function
 
@@ -251,6 +251,11 @@ DBErrorHandler:
 
         frmTarget.LastSQLCommand = strSQL
 
+        If Not booRetVal Then
+            DeleteCompanyData = False
+            Exit Function
+        End If
+
         'DELETE RECORDS FROM HISTORY
         strSQL = "DELETE FROM HISTORY" _
                                 & " WHERE" _
@@ -260,6 +265,11 @@ DBErrorHandler:
         booRetVal = ExecuteMySQLStatement(strSQL, frmTarget.DatabaseConnection, "")
 
         frmTarget.LastSQLCommand = strSQL
+
+        If Not booRetVal Then
+            DeleteCompanyData = False
+            Exit Function
+        End If
 
         'DELETE RECORDS FROM DOCUMENTS
         strSQL = "DELETE FROM DOCUMENTS" _
@@ -271,6 +281,11 @@ DBErrorHandler:
 
         frmTarget.LastSQLCommand = strSQL
 
+        If Not booRetVal Then
+            DeleteCompanyData = False
+            Exit Function
+        End If
+
         'DELETE RECORDS FROM EXTRA_INFO
         strSQL = "DELETE FROM EXTRA_INFO" _
                                 & " WHERE" _
@@ -281,6 +296,11 @@ DBErrorHandler:
 
         frmTarget.LastSQLCommand = strSQL
 
+        If Not booRetVal Then
+            DeleteCompanyData = False
+            Exit Function
+        End If
+
         '       FINALLY DELETE THE PARENT RECORD FROM CUSTOMER_COMPANY
         strSQL = "DELETE FROM CUSTOMER_COMPANY" _
                & " WHERE COMPANY_ID = '" & CleanUpSQLForMySQL(frmTarget.txtCompanyID.Text, False) & "'"
@@ -290,7 +310,7 @@ DBErrorHandler:
 
         frmTarget.LastSQLCommand = strSQL
 
-        DeleteCompanyData = True
+        DeleteCompanyData = booRetVal
 
         Exit Function
 
@@ -420,7 +440,8 @@ DBErrorHandler:
 
         booRetVal = ExecuteMySQLStatement(strSQL, frmTarget.DatabaseConnection, "")
 
-        InsertNewContactData = True
+        InsertNewContactData = booRetVal
+        If booRetVal Then strNewContactID = NewIDNumber
 
         frmTarget.LastSQLCommand = strSQL
 
@@ -472,7 +493,7 @@ DBErrorHandler:
 
         frmTarget.LastSQLCommand = strSQL
 
-        UpdateContactData = True
+        UpdateContactData = booRetVal
 
         Exit Function
 
@@ -559,7 +580,8 @@ DBErrorHandler:
 
         booRetVal = ExecuteMySQLStatement(strSQL, frmTarget.DatabaseConnection, "")
 
-        InsertNewCustomerData = True
+        InsertNewCustomerData = booRetVal
+        If booRetVal Then strNewCustomerID = NewIDNumber
 
         frmTarget.LastSQLCommand = strSQL
 
@@ -612,7 +634,7 @@ DBErrorHandler:
 
         frmTarget.LastSQLCommand = strSQL
 
-        UpdateCustomerData = True
+        UpdateCustomerData = booRetVal
 
         Exit Function
 
@@ -649,7 +671,7 @@ DBErrorHandler:
 
         dsDataRow = dsDataSet.Tables(0).Rows(0)
 
-        GetSingleProgramSetting = dsDataRow("SETTINGS_VALUE")
+        GetSingleProgramSetting = dsDataRow("SETTINGS_VALUE").ToString()
 
         Exit Function
 
@@ -713,7 +735,7 @@ DBErrorHandler:
 
         dlgTarget.LastSQLCommand = strSQL
 
-        InsertDocuments = True
+        InsertDocuments = booRetVal
 
         dlgTarget.LastSQLCommand = strSQL
 
