@@ -86,6 +86,8 @@ Public Class CRMCompanyTests
         Try
             Assert.Equal("Birch Ltd", frm.txtCompanyName.Text)
             Assert.Equal("[Record No : 1 out of 1]", frm.lblRecordNumber.Text)
+            ClickToolbar(frm.tbbRefresh)
+            Assert.Equal("Birch Ltd", frm.txtCompanyName.Text)
 
             frm.mnuLoadAllRecord.PerformClick()
             Assert.Equal("[Record No : 1 out of 2]", frm.lblRecordNumber.Text)

@@ -143,7 +143,7 @@ Public Class CRMIndividualTests
         Exec(cn, "INSERT INTO HISTORY (HISTORY_ID, TABLE_OWNER, KEY_FIELDNAME_1, KEY_FIELDVALUE_1) VALUES ('H3', 'CUSTOMER_INDIVIDUAL', 'CUSTOMER_ID', 'C2')")
         Exec(cn, "INSERT INTO EXTRA_INFO (EXTRA_INFO_ID, KEY_FIELDNAME_1, KEY_FIELDVALUE_1) VALUES ('X1', 'CUSTOMER_ID', 'C1')")
         Exec(cn, "INSERT INTO DOCUMENTS (DOCUMENT_ID, KEY_FIELDNAME_1, KEY_FIELDVALUE_1) VALUES ('D1', 'CUSTOMER_ID', 'C1')")
-        DeleteCustomerData(frm)
+        Assert.True(DeleteCustomerData(frm))
         frm.mnuLoadAllRecord.PerformClick()
         Assert.Equal("C2", frm.txtCustomerID.Text)
         Assert.Equal(SBS_FORM_RECORD_LABEL_STUB & "1 out of 1]", frm.lblRecordNumber.Text)

@@ -63,6 +63,17 @@ Public Class ProductTests
         Finally
             CloseAll(frm, cn)
         End Try
+
+        ' A product that costs nothing has no margin percentage.
+        cn = OpenConnection()
+        Exec(cn, "UPDATE PRODUCT SET COST_PRICE = 0")
+        frm = OpenForm(cn, "P1")
+        Try
+            Assert.Equal("14.00 (0.00%)", frm.txtMargin.Text)
+            Assert.Equal("15.40 (0.00%)", frm.txtMarginwGST.Text)
+        Finally
+            CloseAll(frm, cn)
+        End Try
     End Sub
 
     <Fact>

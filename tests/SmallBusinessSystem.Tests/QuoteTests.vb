@@ -278,7 +278,9 @@ Public Class QuoteTests
         Dim cn As MySqlConnection = Seed()
         Dim frm As frmQuote = OpenQuotes(cn)
         Try
+            Exec(cn, "UPDATE QUOTE SET CONTACT_NAME = 'Ann Smith' WHERE QUOTE_ID = 'Q1'")
             Assert.True(CreateNewQuoteVersion(frm))
+            Assert.Equal("Ann Smith", CStr(Scalar(cn, "SELECT CONTACT_NAME FROM QUOTE WHERE QUOTE_ID = 'Q1' AND QUOTE_VERSION = 2")))
             Assert.Equal("1OBSOLETE 2CURRENT", CStr(Scalar(cn, "SELECT GROUP_CONCAT(CONCAT(QUOTE_VERSION, QUOTE_STATUS) ORDER BY QUOTE_VERSION SEPARATOR ' ') FROM QUOTE WHERE QUOTE_ID = 'Q1'")))
             Assert.Equal("Smith,Ann [C1]", CStr(Scalar(cn, "SELECT CUSTOMER_NAME FROM QUOTE WHERE QUOTE_ID = 'Q1' AND QUOTE_VERSION = 2")))
             Assert.Equal("P001 P002", CStr(Scalar(cn, "SELECT GROUP_CONCAT(PRODUCT_ID ORDER BY QUOTE_LINE_NO SEPARATOR ' ') FROM QUOTE_DETAILS WHERE QUOTE_ID = 'Q1' AND QUOTE_VERSION = 2")))
