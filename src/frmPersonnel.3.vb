@@ -1,3 +1,0 @@
-Partial Public Class frmPersonnel
-	Inherits System.Windows.Forms.Form
-End Class

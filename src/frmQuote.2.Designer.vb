@@ -1,4 +1,0 @@
-Partial Class frmQuote
-    Inherits System.Windows.Forms.Form
-
-End Class
