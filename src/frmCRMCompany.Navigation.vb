@@ -318,7 +318,6 @@ LoadAllRecords_Error:
 
         Dim intRecordCount As Integer
         Dim intCurrentRecordNumber As Integer
-        Dim intRowIndex As Integer
 
         CurrentDataSet = LoadMySQLTableIntoDataSet(SBS_CRM_COMPANY_TABLE_NAME, DatabaseConnection, strLastSearchClause, "", intRecordCount, LastSQLQuery)
         LastSQLCommand = LastSQLQuery
@@ -328,12 +327,7 @@ LoadAllRecords_Error:
             ' Refresh reruns the last query and reopens the row of the company on screen. Only
             ' when that company is no longer there does the same row position open.
             intCurrentRecordNumber = CurrentRowPointer
-            For intRowIndex = 0 To CurrentDataSet.Tables(0).Rows.Count - 1
-                If DBNullToString(CurrentDataSet.Tables(0).Rows(intRowIndex).Item("COMPANY_ID"), False) = txtCompanyID.Text Then
-                    intCurrentRecordNumber = intRowIndex
-                    Exit For
-                End If
-            Next
+            intCurrentRecordNumber = FindRowNumber(CurrentDataSet, "COMPANY_ID", txtCompanyID.Text, intCurrentRecordNumber)
             blnDataLoaded = NavigateToRecordNumber(intCurrentRecordNumber, CurrentDataSet, CurrentDataRow, CurrentRowPointer)
             blnDataLoaded = PopulateScreen(CurrentDataRow)
         End If

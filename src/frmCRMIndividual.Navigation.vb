@@ -143,7 +143,6 @@ PROC_ERR:
         On Error GoTo PROC_ERR
 
         Dim intCurRowPointer As Integer
-        Dim X As Integer
         Dim blnNavigated As Boolean
 
         Call CheckForChanges()
@@ -155,12 +154,7 @@ PROC_ERR:
             ' Copied to a local first because CurrentRowPointer is also passed as the output
             ' argument that NavigateToRecordNumber fills.
             intCurRowPointer = CurrentRowPointer
-            For X = 0 To CurrentDataSet.Tables(0).Rows.Count - 1
-                If DBNullToString(CurrentDataSet.Tables(0).Rows(X).Item("CUSTOMER_ID"), False) = txtCustomerID.Text Then
-                    intCurRowPointer = X
-                    Exit For
-                End If
-            Next
+            intCurRowPointer = FindRowNumber(CurrentDataSet, "CUSTOMER_ID", txtCustomerID.Text, intCurRowPointer)
             blnNavigated = NavigateToRecordNumber(intCurRowPointer, CurrentDataSet, CurrentDataRow, CurrentRowPointer)
 
             blnNavigated = PopulateScreen(CurrentDataRow)

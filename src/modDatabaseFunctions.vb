@@ -194,6 +194,19 @@ ErrorHandler:
     End Function
 
     ''' <summary>
+    ''' The index of the first row whose strField holds strValue, or intDefault when no row does.
+    ''' </summary>
+    Public Function FindRowNumber(ByVal dsDataSet As DataSet, ByVal strField As String, _
+                                  ByVal strValue As String, ByVal intDefault As Integer) As Integer
+        Dim intRow As Integer
+
+        For intRow = 0 To dsDataSet.Tables(0).Rows.Count - 1
+            If DBNullToString(dsDataSet.Tables(0).Rows(intRow).Item(strField)) = strValue Then Return intRow
+        Next
+        Return intDefault
+    End Function
+
+    ''' <summary>
     ''' Moves to the first, previous, next or last row (SBS_RECORD_NAV_*), clamped to the table.
     ''' </summary>
     Public Function NavigateRecord(ByVal strDirection As String, ByVal dsDataSet As DataSet, _
