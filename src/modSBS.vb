@@ -251,10 +251,7 @@ DBErrorHandler:
 
         frmTarget.LastSQLCommand = strSQL
 
-        If Not booRetVal Then
-            DeleteCompanyData = False
-            Exit Function
-        End If
+        If Not booRetVal Then Return False
 
         'DELETE RECORDS FROM HISTORY
         strSQL = "DELETE FROM HISTORY" _
@@ -266,10 +263,7 @@ DBErrorHandler:
 
         frmTarget.LastSQLCommand = strSQL
 
-        If Not booRetVal Then
-            DeleteCompanyData = False
-            Exit Function
-        End If
+        If Not booRetVal Then Return False
 
         'DELETE RECORDS FROM DOCUMENTS
         strSQL = "DELETE FROM DOCUMENTS" _
@@ -281,10 +275,7 @@ DBErrorHandler:
 
         frmTarget.LastSQLCommand = strSQL
 
-        If Not booRetVal Then
-            DeleteCompanyData = False
-            Exit Function
-        End If
+        If Not booRetVal Then Return False
 
         'DELETE RECORDS FROM EXTRA_INFO
         strSQL = "DELETE FROM EXTRA_INFO" _
@@ -296,10 +287,7 @@ DBErrorHandler:
 
         frmTarget.LastSQLCommand = strSQL
 
-        If Not booRetVal Then
-            DeleteCompanyData = False
-            Exit Function
-        End If
+        If Not booRetVal Then Return False
 
         '       FINALLY DELETE THE PARENT RECORD FROM CUSTOMER_COMPANY
         strSQL = "DELETE FROM CUSTOMER_COMPANY" _
