@@ -389,7 +389,7 @@ ErrorHandler:
 
         lngToday = Now.Date
         ts = lngToday.Subtract(dtStartDate)
-        DaysDiff = ts.Days / SBS_WORKING_DAYS_IN_A_WEEK  'gives number of weeks
+        DaysDiff = ts.Days \ SBS_WORKING_DAYS_IN_A_WEEK  'gives number of whole weeks
 
         'now get the rate per period e.g one week/two weeks
         SQLStatement = GetSingleProgramSetting(strAbsenceType & "_ABSRATE", cnDBConnection)

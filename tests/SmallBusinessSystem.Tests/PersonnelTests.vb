@@ -360,6 +360,8 @@ Public Class PersonnelTests
             frm.cboAbsenceType.SelectedItem = "ANNUAL"
             frm.cmdAbsUpdate.PerformClick()
             Assert.Equal("28 (3.50 days)", frm.txtNoOfAbsHours.Text)
+            ' A week not yet completed gains nothing: 74 days are still 10 weeks.
+            Assert.Equal(28.0, CalculateAbsences(strID, "ANNUAL", Today.AddDays(-74), cn))
 
             ' Opened from the list in update mode and changed.
             dlg = New dlgAbsences
