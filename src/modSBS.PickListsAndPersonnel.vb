@@ -154,7 +154,7 @@ PopulateComboBoxWithContacts_Error:
         On Error GoTo ExportDataToFile_Error
         
         Dim intRowCount As Integer, intColCount As Integer
-        Dim strDataLine As String, fExport As System.IO.StreamWriter
+        Dim strDataLine As String, strValue As String, fExport As System.IO.StreamWriter
         Dim rowTarget As DataRow, astrFields() As String, fRet As Boolean
         
         ' The same field list is written as the header line and used to pick columns. Each name
@@ -188,7 +188,11 @@ PopulateComboBoxWithContacts_Error:
             
             strDataLine = ""
             For intColCount = 0 To astrFields.Length - 1
-                strDataLine = strDataLine & rowTarget.Item(astrFields(intColCount)) & ","
+                ' A value holding a comma, quote or line break is quoted, its quotes doubled, so
+                ' that it stays one column.
+                strValue = rowTarget.Item(astrFields(intColCount)) & ""
+                If strValue.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then strValue = """" & Replace(strValue, """", """""") & """"
+                strDataLine = strDataLine & strValue & ","
             Next
             ' Every pass of the inner loop adds a trailing comma, so one is cut here. For example,
             ' fields "A,B" with values 1 and 2 give "1,2," and then "1,2".

@@ -162,6 +162,10 @@ Public Class RecordToolsTests
             Dim astrLines() As String = System.IO.File.ReadAllLines(strFile)
             Assert.Equal("Record Count: 3", astrLines(1))
             Assert.Equal("COMPANY_ID,COMPANY_NAME|C1,Acme Ltd|C2,Acme Pty|C3,Zenith", String.Join("|", astrLines, 3, astrLines.Length - 3))
+            ' A name with a comma and quotes stays one quoted column.
+            dlg.CurrentDataSet.Tables(0).Rows(2)("COMPANY_NAME") = "Zenith, ""Z"" Co"
+            Assert.True(ExportDataToCSVFile(dlg.CurrentDataSet, dlg.SourceTableName, strFields, strFile))
+            Assert.Equal("C3,""Zenith, """"Z"""" Co""", System.IO.File.ReadAllLines(strFile)(6))
 
             ' A field that the data set lacks fails the export.
             Assert.False(ExportDataToCSVFile(dlg.CurrentDataSet, dlg.SourceTableName, "NO_SUCH_FIELD", strFile))
