@@ -1074,7 +1074,7 @@ Partial Public Class frmInvoice
         Me.dtpInvDueDate.Name = "dtpInvDueDate"
         Me.dtpInvDueDate.Size = New System.Drawing.Size(131, 21)
         Me.dtpInvDueDate.TabIndex = 109
-        Me.dtpInvDueDate.Tag = "INVOICE_DATE,DATE"
+        Me.dtpInvDueDate.Tag = "INVOICE_DUE_DATE,DATE"
         '
         'cboInvoicePaid
         '
