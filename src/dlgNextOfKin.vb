@@ -497,8 +497,9 @@ ErrorHandler:
     End Function
 
     ''' <summary>
-    ''' blnInsert selects between inserting a new record and updating the existing one. Title and
-    ''' relationship are checked against their lookup values before the record is written. The whole
+    ''' blnInsert selects between inserting a new record and updating the existing one. The address
+    ''' is offered to the COUNTRIES lookup, and title and relationship are checked against their
+    ''' lookup values, before the record is written. The whole
     ''' form is passed on, so the writer reads the values from these controls and properties.
     ''' </summary>
     Private Sub SaveNextOfKinData(ByVal blnInsert As Boolean)
@@ -508,6 +509,7 @@ ErrorHandler:
         Dim blnFound As Boolean
 
         blnFound = CBool(ReadSettingsInXML("Settings", "LookupOption", Application.StartupPath & "\" & SBS_INI_XML_FILENAME, "False", False))
+        Call CheckCountryStateLookup()
 
         Call CheckLookupValues(cboTitle, SBS_PERSONNEL_NEXTOF_KIN_TABLE_NAME, DatabaseConnection)
         Call CheckLookupValues(cboRelationship, SBS_PERSONNEL_NEXTOF_KIN_TABLE_NAME, DatabaseConnection)
