@@ -142,7 +142,8 @@ ERROR_HANDLER:
             blnResult = UpdatePAbsenceData(Me)
         End If
 
-        If blnResult Then Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        If Not blnResult Then Exit Sub
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Call Me.Close()
 
         Exit Sub

@@ -113,12 +113,12 @@ ErrorHandler:
         Call CheckLookupValues(cboTopic, SBS_MODULE_CRM_COMPANY_OPP_INFO, DatabaseConnection)
         Call CheckLookupValues(cboImportance, SBS_MODULE_CRM_COMPANY_OPP_INFO, DatabaseConnection)
 
-        ' Any mode other than new takes the update path. The company form reloads its list after
-        ' the dialog closes in every case.
+        ' Any mode other than new takes the update path. A failed save keeps the dialog open; the
+        ' company form reloads its list after the dialog closes.
         If FormMode = SBS_FORM_MODE_NEW Then
-            Call InsertCompOpportunity(Me)
+            If Not InsertCompOpportunity(Me) Then Exit Sub
         Else
-            Call UpdateCompOpportunity(Me)
+            If Not UpdateCompOpportunity(Me) Then Exit Sub
         End If
 
         Me.DialogResult = System.Windows.Forms.DialogResult.OK

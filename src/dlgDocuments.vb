@@ -398,10 +398,12 @@ Err_Handler: SBSErrorHandling("dlgDocuments.vb", "PopulateScreen", Err.Number, E
         Else
             If UpdateDocuments(Me) Then
                 MsgBox("The record was successfully updated", MsgBoxStyle.Information, "Successful update")
+            Else
+                Exit Sub
             End If
         End If
 
-        ' The dialog closes after a successful insert, and after an update whether or not it reported success.
+        ' The dialog closes after a successful insert or update.
         Me.Close()
         '--MODULE CONTROL ENDS HERE--
 

@@ -318,16 +318,20 @@ ErrorHandler:
         Call CheckLookupValues(cboFieldName, OwnerTableName, DatabaseConnection)
 
         ' Insert and update read the entry from this form's properties and controls. The form
-        ' closes after either path, whether or not success was reported.
+        ' closes once either path reported success, and stays open after a failure.
         If blnInsert Then
             ' Apply the record insert
             If InsertXtraInfo(Me) Then
                 MsgBox("The record was successfully inserted", vbOKOnly + vbInformation, "Successful insertion")
+            Else
+                Exit Sub
             End If
         Else
             ' Apply the record update
             If UpdateXtraInfo(Me) Then
                 MsgBox("The record was successfully updated", vbOKOnly + vbInformation, "Successful update")
+            Else
+                Exit Sub
             End If
         End If
 

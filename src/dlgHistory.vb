@@ -320,13 +320,13 @@ PopulateScreen_Error:
         On Error GoTo dlgHistory_SaveContactHistData_Error
 
         If blnInsert Then   ' We are inserting a new record
-            If InsertHistory(Me) Then MsgBox("The record was successfully inserted", MsgBoxStyle.Information, "Successful insertion")
+            If InsertHistory(Me) Then MsgBox("The record was successfully inserted", MsgBoxStyle.Information, "Successful insertion") Else Exit Sub
         Else   ' We are updating a record
-            If UpdateHistory(Me) Then MsgBox("The record was successfully updated", MsgBoxStyle.Information, "Successful update")
+            If UpdateHistory(Me) Then MsgBox("The record was successfully updated", MsgBoxStyle.Information, "Successful update") Else Exit Sub
         End If
 
-        ' The dialog closes whether or not the insert or update reported success; only the
-        ' confirmation message depends on the result.
+        ' The dialog closes once the insert or update reported success; after a failure it stays
+        ' open with the user's text.
         Call Me.Close()
 
         Exit Sub

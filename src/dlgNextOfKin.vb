@@ -517,16 +517,19 @@ ErrorHandler:
         If blnInsert = True Then
             If InsertNextOfKin(Me) = True Then
                 MsgBox("The record was successfully inserted", MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Successful insertion")
+            Else
+                Exit Sub
             End If
         Else
             If UpdateNextOfKin(Me) = True Then
                 MsgBox("The record was successfully updated", MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Successful update")
+            Else
+                Exit Sub
             End If
         End If
 
-        ' The dialog closes whether or not the insert or update reported success. Only the success
-        ' message depends on the result. If an error is raised before this line, the handler exits
-        ' and the dialog stays open.
+        ' The dialog closes once the insert or update reported success. After a failure, or an
+        ' error raised before this line, the dialog stays open.
         Me.Close()
 
 Exit_Handler:

@@ -154,7 +154,8 @@ cboQualificationID_SelectedIndexChanged_Error:
             blnResult = UpdatePersonnelQualfData(Me)
         End If
 
-        If blnResult Then Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        If Not blnResult Then Exit Sub
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Call Me.Close()
 
         Exit Sub
