@@ -162,13 +162,13 @@ ErrHandler:
 
     ''' <summary>
     ''' CheckForChanges runs on every close, whether from the window's close box or from Cancel.
-    ''' This handler never sets e.Cancel, so if CheckForChanges raises an error, the error is
+    ''' Cancel in its prompt keeps the form open. If CheckForChanges raises an error, the error is
     ''' reported and the form still closes.
     ''' </summary>
     Private Sub dlgContactsForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         On Error GoTo ErrHandler
 
-        CheckForChanges()
+        e.Cancel = Not CheckForChanges()
 
 EventExit:
 

@@ -675,16 +675,21 @@ PROC_ERR:
 
     End Sub
 
-    Private Sub CheckForChanges()
+    Private Function CheckForChanges() As Boolean
 
         'PURPOSE: To check the form for changes before closing
 
         On Error GoTo PROC_ERR
+        ' Cancel returns False, so that the caller stops and the edits stay.
+        CheckForChanges = True
+        Dim intAnswer As MsgBoxResult
 
         If HasBeenChanged = True Then
-            ' Only Yes saves. No and Cancel both return without saving, and callers cannot tell
-            ' them apart. A successful save from here also closes the dialog through SaveContactData.
-            If MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", vbYesNoCancel, "Content has been changed") = vbYes Then
+            ' Only Yes saves, and No goes on without saving. A successful save from here also closes
+            ' the dialog through SaveContactData.
+            intAnswer = MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", vbYesNoCancel, "Content has been changed")
+            If intAnswer = MsgBoxResult.Cancel Then Return False
+            If intAnswer = MsgBoxResult.Yes Then
                 ' New mode inserts; browse and update mode both update.
                 If FormMode = SBS_FORM_MODE_NEW Then
                     SaveContactData(True) 'Specifies that a new record should be inserted
@@ -694,13 +699,13 @@ PROC_ERR:
             End If
         End If
 
-        Exit Sub
+        Exit Function
 
 PROC_ERR:
 
         SBSErrorHandling("dlgContactsForm.vb", "CheckForChanges", Err.Number, Err.Source, Err.Description)
 
-    End Sub
+    End Function
 
 #End Region
 

@@ -241,6 +241,7 @@ UI_ErrorHandler:
         'Outputs    : None
 
         Dim blnSuccess As Boolean
+        Dim strReportID As String
 
         On Error GoTo UI_ErrorHandler
 
@@ -250,10 +251,15 @@ UI_ErrorHandler:
             Exit Sub
         End If
 
+        ' Pending edits are offered for saving first. A save reloads the list, so the chosen ID is
+        ' read before.
+        strReportID = lstReportIDs.Items(lstReportIDs.SelectedIndex)
+        If Not CheckForChanges() Then Exit Sub
+
         ' Leaving insert mode first makes the ID box read-only before the record's values are
         ' loaded into it.
         InsertMode = False
-        blnSuccess = RetrieveReportDetails(lstReportIDs.Items(lstReportIDs.SelectedIndex))
+        blnSuccess = RetrieveReportDetails(strReportID)
 
         Exit Sub
 UI_ErrorHandler:
@@ -346,7 +352,7 @@ UI_ErrorHandler:
         On Error GoTo UI_ErrorHandler
 
         'Check for changes
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         'Set text boxes to blank
         txtReportID.Text = ""
@@ -391,17 +397,22 @@ UI_ErrorHandler:
         GenericErrorHandler("dlgSearchForm.vb", "CheckNewReportAgainstList", Err.Number, Err.Description, "", "", "")
     End Function
 
-    Private Sub CheckForChanges()
+    Private Function CheckForChanges() As Boolean
         'Purpose    : Checks to see if the current form had been modified and if required, it will save the changes
         'Inputs     : None
-        'Outputs    : None
+        'Outputs    : False when the user cancels
 
         On Error GoTo UI_ErrorHandler
+        ' Cancel returns False, so that the caller stops and the edits stay.
+        CheckForChanges = True
+        Dim intAnswer As MsgBoxResult
 
         If HasBeenChanged Then
-            ' No and Cancel both let the caller continue without saving, so unsaved edits are
-            ' dropped. A save rejected for a blank or duplicate ID also lets the caller continue.
-            If MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", MsgBoxStyle.YesNoCancel, "Content has been changed") = MsgBoxResult.Yes Then
+            ' No lets the caller continue without saving, so unsaved edits are dropped. A save
+            ' rejected for a blank or duplicate ID also lets the caller continue.
+            intAnswer = MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", MsgBoxStyle.YesNoCancel, "Content has been changed")
+            If intAnswer = MsgBoxResult.Cancel Then Return False
+            If intAnswer = MsgBoxResult.Yes Then
                 If InsertMode Then
                     SaveReportData(True)
                 Else
@@ -410,10 +421,10 @@ UI_ErrorHandler:
             End If
         End If
 
-        Exit Sub
+        Exit Function
 UI_ErrorHandler:
         SBSErrorHandling("dlgSearchForm.vb", "CheckForChanges", Err.Number, Err.Source, Err.Description, "", "")
-    End Sub
+    End Function
 
     Private Sub SaveReportData(ByVal blnInsert As Boolean)
         'Purpose    : Saves the report to database depending on insert mode or updating record
@@ -440,12 +451,16 @@ UI_ErrorHandler:
             'Insert
             If InsertReportData(Me) Then
                 MsgBox("The record was successfully inserted", MsgBoxStyle.Information, "Successful insertion")
+            Else
+                Exit Sub
             End If
 
         Else
             'Update
             If UpdateReportData(Me) Then
                 MsgBox("The record was successfully updated", MsgBoxStyle.Information, "Successful update")
+            Else
+                Exit Sub
             End If
         End If
 
@@ -454,8 +469,7 @@ UI_ErrorHandler:
 
         'Set modified and insert mode to false
         HasBeenChanged = False
-        ' The list is reloaded and both flags are cleared even when the insert or update call
-        ' returns False.
+        ' The list is reloaded and both flags are cleared once the insert or update succeeded.
         InsertMode = False
 
         Exit Sub

@@ -147,7 +147,7 @@ ErrorHandler:
 
         On Error GoTo ErrorHandler
 
-        Call CheckForChanges() 'Check for any unsaved record
+        If Not CheckForChanges() Then Exit Sub 'Check for any unsaved record
         'Prepare the screen for searching
         txtCompanyID.ReadOnly = False
         Me.txtCompanyID.Text = ""

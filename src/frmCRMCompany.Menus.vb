@@ -380,7 +380,7 @@ ErrorHandler:
 
         ' CheckForChanges runs before the jump so that edits to the record on screen are dealt
         ' with before it is replaced.
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
         FormMode = SBS_FORM_MODE_BROWSE
 
         If CurrentDataSet.Tables(0).Rows.Count > 0 Then

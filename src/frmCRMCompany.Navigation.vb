@@ -179,7 +179,7 @@ ChangeFormMode_Error:
         On Error GoTo BrowsingRecords_Error
 
         ' First, we really need to check to see whether the current record has been modified. Prompt and save if needed
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         FormMode = SBS_FORM_MODE_BROWSE
 
@@ -278,7 +278,7 @@ DeleteRecord_Error:
     Private Sub LoadAllRecords()
         On Error GoTo LoadAllRecords_Error
 
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
         strLastSearchClause = ""
         Dim intRecordCount As Integer
         ' Empty filter and sort strings load the whole company table. LastSQLCommand keeps this
@@ -314,7 +314,7 @@ LoadAllRecords_Error:
     Private Sub RefreshSpecificRecord()
         On Error GoTo RefreshSpecificRecord_Error
 
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         Dim intRecordCount As Integer
         Dim intCurrentRecordNumber As Integer
@@ -355,13 +355,18 @@ RefreshSpecificRecord_Error:
     End Sub
 
     ' **** Prompt user if the current screen contents have been modified when user navigate to other record. Answering yes will trigger an update
-    Private Sub CheckForChanges()
+    Private Function CheckForChanges() As Boolean
         On Error GoTo CheckForChanges_Error
+        ' Cancel returns False, so that the caller stops and the edits stay.
+        CheckForChanges = True
+        Dim intAnswer As MsgBoxResult
 
         If HasBeenChanged = True Then
-            ' No and Cancel both return without saving, and every caller then carries on loading
-            ' or navigating. True is passed only in New mode.
-            If MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", vbYesNoCancel, "Content has been changed") = vbYes Then
+            ' No returns without saving, and the caller then carries on loading or navigating.
+            ' True is passed only in New mode.
+            intAnswer = MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", vbYesNoCancel, "Content has been changed")
+            If intAnswer = MsgBoxResult.Cancel Then Return False
+            If intAnswer = MsgBoxResult.Yes Then
                 If FormMode = SBS_FORM_MODE_NEW Then
                     SaveCompanyData(True)
                 Else
@@ -370,12 +375,12 @@ RefreshSpecificRecord_Error:
             End If
         End If
 
-        Exit Sub
+        Exit Function
 
 CheckForChanges_Error:
 
         SBSErrorHandling("frmCRMCompany.vb", "CheckForChanges", Err.Number, Err.Source, Err.Description)
-    End Sub
+    End Function
 
     ' **** Populate the associated company contacts in the listview box
     Private Sub PopulateContactListView(ByVal strCompanyID As String)

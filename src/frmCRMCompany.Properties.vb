@@ -532,8 +532,9 @@ myerrhandler:
 
         On Error GoTo myerrhandler
 
-        ' Runs while the form closes. An error here is logged and does not cancel the close.
-        CheckForChanges()
+        ' Runs while the form closes. Cancel in the prompt keeps the form open; an error here is
+        ' logged and does not cancel the close.
+        e.Cancel = Not CheckForChanges()
         Exit Sub
 
 myerrhandler:

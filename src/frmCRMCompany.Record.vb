@@ -265,15 +265,19 @@ ErrorHandler:
         If blnInsert = True Then
             If InsertNewCompanyData(Me, strCreationTime) = True Then
                 MsgBox("The record was successfully inserted", MsgBoxStyle.Information, "Successful insertion")
+            Else
+                Exit Sub
             End If
         Else
             If UpdateCompanyData(Me) = True Then
                 MsgBox("The record was successfully updated", MsgBoxStyle.Information, "Successful update")
+            Else
+                Exit Sub
             End If
         End If
 
-        ' This runs whether or not the insert or update returned True; only the message depends on
-        ' the result. An error raised during the save jumps to the handler and skips these lines.
+        ' This runs once the insert or update returned True. A failed save, or an error raised
+        ' during it, skips these lines, and the edits stay.
         FormMode = SBS_FORM_MODE_BROWSE
         HasBeenChanged = False
         ' The record is reloaded after saving so that database-assigned values, such as the ID and
@@ -289,7 +293,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         ' Check if there is a record that requires saving
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         ' The ID and creation date are set to SBS_AUTO_ASSIGNED. The remove buttons test the ID
         ' for this value to recognise a record that has not been saved yet.

@@ -213,7 +213,7 @@ BLOCK_ERR:
         On Error GoTo BLOCK_ERR
 
         ' Now prepare screen for Search entry
-        Call CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
         ' CheckForChanges runs before anything is cleared, while the fields and HasBeenChanged
         ' still hold the previous record's state. HasBeenChanged is reset only further down.
         txtCustomerID.ReadOnly = False

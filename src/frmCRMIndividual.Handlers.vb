@@ -21,8 +21,8 @@ ErrorHandler:
 	Private Sub frmCRMIndividual_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 		On Error GoTo ErrorHandler
 
-		' Offers to save unsaved edits; the close is not cancelled.
-		CheckForChanges()
+		' Offers to save unsaved edits; Cancel in the prompt keeps the form open.
+		e.Cancel = Not CheckForChanges()
 
 		Exit Sub
 ErrorHandler:

@@ -14,7 +14,7 @@ Partial Public Class frmCRMIndividual
 
         ' Runs before navigation so pending edits can be saved while CurrentDataRow still points
         ' at the edited record.
-        Call CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
         FormMode = SBS_FORM_MODE_BROWSE
 
 
@@ -110,7 +110,7 @@ PROC_ERR:
         Dim blnNavigated As Boolean
 
         ' Offers to save before CurrentDataSet is replaced.
-        Call CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         ' Empty where and order strings load every row of the table. This replaces any search
         ' result held in CurrentDataSet.
@@ -145,7 +145,7 @@ PROC_ERR:
         Dim intCurRowPointer As Integer
         Dim blnNavigated As Boolean
 
-        Call CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         CurrentDataSet = LoadMySQLTableIntoDataSet(SBS_CRM_INDIVIDUAL_TABLE_NAME, DatabaseConnection, "", "", intTotalRows, LastSQLQuery)
         LastSQLCommand = LastSQLQuery
@@ -180,13 +180,17 @@ PROC_ERR:
         SBSErrorHandling("frmCRMIndividual.vb", "RefreshSpecificRecord", Err.Number, Err.Source, Err.Description, "", "")
     End Sub
 
-    Private Sub CheckForChanges()
+    Private Function CheckForChanges() As Boolean
         On Error GoTo PROC_ERR
+        ' Cancel returns False, so that the caller stops and the edits stay.
+        CheckForChanges = True
+        Dim intAnswer As MsgBoxResult
 
         If HasBeenChanged Then
-            ' Only Yes saves. No and Cancel both let the caller continue, and HasBeenChanged is
-            ' not cleared here.
-            If MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", MsgBoxStyle.YesNoCancel, "Content has been changed") = MsgBoxResult.Yes Then
+            ' Only Yes saves. No lets the caller continue, and HasBeenChanged is not cleared here.
+            intAnswer = MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", MsgBoxStyle.YesNoCancel, "Content has been changed")
+            If intAnswer = MsgBoxResult.Cancel Then Return False
+            If intAnswer = MsgBoxResult.Yes Then
                 ' A record in new mode is saved with True, any other with False.
                 If FormMode = SBS_FORM_MODE_NEW Then
                     Call SaveCustomerData(True)
@@ -197,11 +201,11 @@ PROC_ERR:
         End If
 
 PROC_EXIT:
-        Exit Sub
+        Exit Function
 
 PROC_ERR:
         SBSErrorHandling("frmCRMIndividual.vb", "CheckForChanges", Err.Number, Err.Source, Err.Description, "", "")
-    End Sub
+    End Function
 
     Private Sub PopulateHistoryListBox(ByVal strCustomerID As String)
         Dim intTotalRows As Integer

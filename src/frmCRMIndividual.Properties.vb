@@ -680,7 +680,7 @@ ErrorHandler:
 
         ' CheckForChanges is called while the form is still in its current mode. Browse mode is
         ' set only after it returns.
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
         FormMode = SBS_FORM_MODE_BROWSE
 
         If CurrentDataSet.Tables(0).Rows.Count > 0 Then

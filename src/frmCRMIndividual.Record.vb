@@ -269,7 +269,7 @@ DisplayFrmCRMIndividError:
         On Error GoTo DisplayFrmCRMIndividError
 
         'check if there are any changes to be saved first
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         'clear all the data
         txtCustomerID.Text = SBS_AUTO_ASSIGNED  'can leave this one now

@@ -146,7 +146,7 @@ ErrorHandler:
         Dim result As Boolean
 
         'Check for changes before re-loading records
-        Call CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         'Re-load the whole table
         CurrentDataSet = LoadMySQLTableIntoDataSet(SBS_INVOICE_TABLE_NAME, DatabaseConnection, _
@@ -279,10 +279,9 @@ ErrorHandler:
     End Sub
 
     ''' <summary>
-    ''' Saving runs in a fixed order: the overdue reminder and the Outlook entry are added first,
-    ''' then the insert or update runs. The reminder and calendar entry are created whatever the
-    ''' save result, and the form goes back to BROWSE with HasBeenChanged cleared even when the save
-    ''' returns False.
+    ''' Saving runs in a fixed order: the insert or update runs first, then the overdue reminder and
+    ''' the Outlook entry are added under the saved invoice's ID. When the save returns False, the
+    ''' routine stops there, and the form keeps its mode and the user's edits.
     ''' </summary>
     Private Sub SaveInvoiceData(ByVal blnInsert As Boolean)
         On Error GoTo ErrorHandler
@@ -300,6 +299,25 @@ ErrorHandler:
         'Check lookup value
         CheckLookupValues(cboInvoicePaid, SBS_MODULE_INVOICE, DatabaseConnection)
 
+
+        'Check if insert new data is required
+        If blnInsert Then
+            'Has elected to insert
+            result = InsertNewInvoiceData(Me)
+            If result = True Then
+                MsgBox("The record was successfully inserted", MsgBoxStyle.OKOnly + MsgBoxStyle.Information, "Successful insertion")
+            Else
+                Exit Sub
+            End If
+        Else
+            'Has elected to update
+            result = UpdateInvoiceData(Me)
+            If result = True Then
+                MsgBox("The record was successfully updated", MsgBoxStyle.OKOnly + MsgBoxStyle.Information, "Successful update")
+            Else
+                Exit Sub
+            End If
+        End If
 
         'We check if we need to update the system event, to let the system
         'shows which invoice is overdue.
@@ -335,21 +353,6 @@ ErrorHandler:
                 .ReminderMinutesBeforeStart = 60
             End With
             result = CreateOutlookCalendarEntry(myOutlookCalendarItem)
-        End If
-
-        'Check if insert new data is required
-        If blnInsert Then
-            'Has elected to insert
-            result = InsertNewInvoiceData(Me)
-            If result = True Then
-                MsgBox("The record was successfully inserted", MsgBoxStyle.OKOnly + MsgBoxStyle.Information, "Successful insertion")
-            End If
-        Else
-            'Has elected to update
-            result = UpdateInvoiceData(Me)
-            If result = True Then
-                MsgBox("The record was successfully updated", MsgBoxStyle.OKOnly + MsgBoxStyle.Information, "Successful update")
-            End If
         End If
 
         'Reset the form to BROWSE mode
@@ -534,7 +537,7 @@ ErrorHandler:
 
         ' Pending edits are checked before the fields are cleared, because clearing would
         ' otherwise lose them.
-        Call CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         ' The ID, version, date and audit fields are made editable so they can be typed as search
         ' values.

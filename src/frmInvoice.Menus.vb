@@ -391,7 +391,7 @@ ErrorHandler:
             Exit Sub
         End If
 
-        Call CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         ' Browse mode is set before navigating, so the populated record is shown read-only.
         FormMode = SBS_FORM_MODE_BROWSE

@@ -175,8 +175,8 @@ InvoiceLoadErr:
         ' When the form is closing
         On Error GoTo InvoiceClosingError
 
-        ' e.Cancel is never set in this handler, so the form closes whatever CheckForChanges does.
-        Call CheckForChanges()
+        ' Cancel in the prompt keeps the form open.
+        e.Cancel = Not CheckForChanges()
 
         Exit Sub
 

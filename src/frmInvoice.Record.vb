@@ -149,7 +149,7 @@ errorhandler:
         On Error GoTo errorhandler
 
         ' Offers to save before navigation overwrites the fields with another record.
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
         FormMode = SBS_FORM_MODE_BROWSE
 
         ' With no rows the pointer is not moved and the screen keeps its current contents.
@@ -164,14 +164,19 @@ errorhandler:
 
     End Sub
 
-    Private Sub CheckForChanges()
+    Private Function CheckForChanges() As Boolean
         On Error GoTo errorhandler
+        ' Cancel returns False, so that the caller stops and the edits stay.
+        CheckForChanges = True
+        Dim intAnswer As MsgBoxResult
         'THIS CHECKS IF THE DATA HAS BEEN CHANGED AND SAVES IT.
 
         If HasBeenChanged = True Then
-            ' Only Yes saves. Any other answer continues without saving, and the caller then
-            ' overwrites the screen.
-            If MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", MsgBoxStyle.YesNoCancel, "Content has been changed") = MsgBoxResult.Yes Then
+            ' Only Yes saves. No continues without saving, and the caller then overwrites the
+            ' screen.
+            intAnswer = MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", MsgBoxStyle.YesNoCancel, "Content has been changed")
+            If intAnswer = MsgBoxResult.Cancel Then Return False
+            If intAnswer = MsgBoxResult.Yes Then
 
 
                 If FormMode = SBS_FORM_MODE_NEW Then
@@ -182,11 +187,11 @@ errorhandler:
             End If
         End If
 
-        Exit Sub
+        Exit Function
 errorhandler:
         SBSErrorHandling("frmInvoice.vb", "CheckForChanges", Err.Number, Err.Source, Err.Description)
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' True shows the locked state (button unpushed, menu unchecked, plain title). False shows the
@@ -222,7 +227,7 @@ errorhandler:
 
         ' Must run before the fields below are cleared, or unsaved edits are lost without a
         ' prompt.
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         Me.txtInvoiceID.Text = SBS_AUTO_ASSIGNED
         Me.txtABNACNNo.Text = ""
@@ -273,7 +278,7 @@ errorhandler:
 
         ' Reloads with no filter, so a screen opened for one invoice shows every invoice after a
         ' refresh.
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         CurrentDataSet = LoadMySQLTableIntoDataSet(SBS_INVOICE_TABLE_NAME, DatabaseConnection, "", "", intTotalRecords, LastSQLQuery)
         LastSQLCommand = LastSQLQuery

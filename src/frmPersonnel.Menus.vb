@@ -209,7 +209,7 @@ ErrorHandl:
         End If
 
         'Do we need to check if we need to save the existing record first.
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
         FormMode = SBS_FORM_MODE_BROWSE
 
         If CurrentDataSet.Tables(0).Rows.Count > 0 Then

@@ -174,7 +174,7 @@ ErrorHandler:
 
         ' Any close, including the Cancel button, comes through here, so unsaved edits are checked
         ' before the form goes.
-        CheckForChanges()
+        e.Cancel = Not CheckForChanges()
 
         Exit Sub
 

@@ -249,7 +249,7 @@ ErrHandler:
 		
 		' Runs before anything is cleared so a save prompt still has the old record's values to
 		' save.
-		CheckForChanges()
+		If Not CheckForChanges() Then Exit Sub
 		
 		'Personnel details
 		txtPersonnelID.Text = SBS_AUTO_ASSIGNED
@@ -427,7 +427,7 @@ ErrHandler:
 		
 		' Save prompt comes before FormMode changes because CheckForChanges uses FormMode to pick
 		' insert or update.
-		CheckForChanges()
+		If Not CheckForChanges() Then Exit Sub
 		
 		FormMode = SBS_FORM_MODE_BROWSE
 		
@@ -458,7 +458,7 @@ ErrHandler:
 		
 		Dim blnResult As Boolean
 		
-		CheckForChanges()
+		If Not CheckForChanges() Then Exit Sub
 		
 		CurrentDataSet = LoadMySQLTableIntoDataSet(SBS_PERSONNEL_TABLE_NAME, DatabaseConnection, "", "", intRecordPointer, LastSQLQuery)
 		
@@ -501,7 +501,7 @@ ErrHandler:
 		Dim intPos As Integer
 		Dim blnResult As Boolean
 		
-		CheckForChanges()
+		If Not CheckForChanges() Then Exit Sub
 		
 		CurrentDataSet = LoadMySQLTableIntoDataSet(SBS_PERSONNEL_TABLE_NAME, DatabaseConnection, "", "", intRecordPointer, LastSQLQuery)
 		
@@ -538,16 +538,20 @@ ErrHandler:
 	End Sub
 	
 	''' <summary>
-	''' Only Yes saves. No and Cancel both return without saving, and the caller carries on either
-	''' way.
+	''' Only Yes saves. No returns without saving and the caller carries on; Cancel stops it.
 	''' </summary>
-	Private Sub CheckForChanges()
+	Private Function CheckForChanges() As Boolean
 		
 		On Error GoTo ErrHandler
+		' Cancel returns False, so that the caller stops and the edits stay.
+		CheckForChanges = True
+		Dim intAnswer As MsgBoxResult
 		
 		If HasBeenChanged = True Then
 			
-			If MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", MsgBoxStyle.YesNoCancel, "Content has been changed") = MsgBoxResult.Yes Then
+			intAnswer = MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", MsgBoxStyle.YesNoCancel, "Content has been changed")
+			If intAnswer = MsgBoxResult.Cancel Then Return False
+			If intAnswer = MsgBoxResult.Yes Then
 				
 				' New mode saves as a new record, every other mode saves over the existing one.
 				If FormMode = SBS_FORM_MODE_NEW Then
@@ -564,10 +568,10 @@ ErrHandler:
 			
 		End If
 		
-		Exit Sub
+		Exit Function
 		
 ErrHandler: 
 		SBSErrorHandling("frmPersonnel.vb", "CheckForChanges", Err.Number, Err.Source, Err.Description, "", "")
 		
-	End Sub
+	End Function
 End Class

@@ -191,7 +191,7 @@ ErrorHandler:
     Private Sub PrepareSearchScreen()
         On Error GoTo ErrorHandler
 
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
         txtPersonnelID.ReadOnly = False
         txtDateCreated.ReadOnly = False
         txtPersonnelID.Text = ""
@@ -275,10 +275,14 @@ ErrorHandler:
         If blnInsert = True Then
             If InsertNewPersonnelData(Me) Then
                 MsgBox("The record was successfully inserted", MsgBoxStyle.Information, "Successful insertion")
+            Else
+                Exit Sub
             End If
         Else
             If UpdatePersonnelData(Me) Then
                 MsgBox("The record was successfully updated", MsgBoxStyle.Information, "Successful update")
+            Else
+                Exit Sub
             End If
         End If
         FormMode = SBS_FORM_MODE_BROWSE

@@ -247,7 +247,7 @@ ErrHandler:
         On Error GoTo ErrHandler
 
         ' easy search screen - blank out all controls
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
         ' Fields that are normally read-only are opened up so they can take search criteria.
         Me.txtProductID.Text = ""
         Me.txtProductID.ReadOnly = False

@@ -255,7 +255,7 @@ ErrorHandler:
 
         ' Pending edits are offered for saving only after the number has passed validation, so a
         ' bad entry never triggers the save prompt.
-        Call CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         FormMode = SBS_FORM_MODE_BROWSE
 
@@ -712,7 +712,7 @@ ErrorHandler:
         Dim blnTempValue As Boolean
         ' Before moving, the user is offered a chance to save edits, and the record is relocked in
         ' browse mode.
-        Call CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         FormMode = SBS_FORM_MODE_BROWSE
 
@@ -735,19 +735,24 @@ ErrorHandler:
                               Err.Description)
     End Sub
 
-    Private Sub CheckForChanges()
+    Private Function CheckForChanges() As Boolean
         'This function checks if the state of the screen has
         'changed and asks the user if he wants to save
         'the data that is on the screen.
 
         On Error GoTo ErrorHandler
+        ' Cancel returns False, so that the caller stops and the edits stay.
+        CheckForChanges = True
+        Dim intAnswer As MsgBoxResult
 
         If HasBeenChanged = True Then
-            ' Only Yes saves. No and Cancel both return without saving, and the caller still goes
-            ' on to move away from the record.
-            If MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", _
+            ' Only Yes saves. No returns without saving, and the caller still goes on to move away
+            ' from the record.
+            intAnswer = MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", _
                        MsgBoxStyle.YesNoCancel, _
-                      "Content has been changed") = MsgBoxResult.Yes Then
+                      "Content has been changed")
+            If intAnswer = MsgBoxResult.Cancel Then Return False
+            If intAnswer = MsgBoxResult.Yes Then
 
                 ' A record still in new mode is inserted; any other mode updates the existing row.
                 If FormMode = SBS_FORM_MODE_NEW Then
@@ -758,7 +763,7 @@ ErrorHandler:
             End If
         End If
 
-        Exit Sub
+        Exit Function
 
 ErrorHandler:
         Call SBSErrorHandling("frmProduct.vb", _
@@ -766,7 +771,7 @@ ErrorHandler:
                               Err.Number, _
                               Err.Source, _
                               Err.Description)
-    End Sub
+    End Function
 
     Private Sub UnlockOrLockRecord(ByVal blnLockState As Boolean)
         'This method will lock or unlock the record dpending on its parameter.
@@ -822,16 +827,20 @@ ErrorHandler:
             'We are inserting, not updating
             If InsertNewProductData(Me) = True Then
                 MsgBox("The record was successfully inserted", 64, "Successful insertion")
+            Else
+                Exit Sub
             End If
         Else
             'We are updating, not inserting
             If UpdateProductData(Me) = True Then
                 MsgBox("The record was successfully updated", 64, "Successful update")
+            Else
+                Exit Sub
             End If
         End If
 
-        ' These steps run whether or not the insert or update reported success. The form returns
-        ' to browse mode and the record is reloaded from the database.
+        ' These steps run once the insert or update reported success. The form returns to browse
+        ' mode and the record is reloaded from the database.
         FormMode = SBS_FORM_MODE_BROWSE
         HasBeenChanged = False
 

@@ -258,7 +258,7 @@ ERROR_HANDLER:
         On Error GoTo ERROR_HANDLER
 
         ' Warn user of unsaved changes
-        Call CheckForChanges()
+        e.Cancel = Not CheckForChanges()
 
         Exit Sub
 

@@ -13,7 +13,7 @@ Partial Public Class frmProduct
 
         ' This is called before any field is cleared, so edits on the current record are checked
         ' before they are lost.
-        Call CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         txtProductID.Text = SBS_AUTO_ASSIGNED
         txtDateCreated.Text = SBS_AUTO_ASSIGNED
@@ -90,7 +90,7 @@ ErrorHandler:
 
         On Error GoTo ErrorHandler
 
-        Call CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         CurrentDataSet = LoadMySQLTableIntoDataSet(SBS_PRODUCT_TABLE_NAME, DatabaseConnection, "", "", RecordCount, LastSQLQuery)
         LastSQLCommand = LastSQLQuery
@@ -356,7 +356,7 @@ ErrorHandler:
 
         On Error GoTo ErrorHandler
 
-        Call CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         CurrentDataSet = LoadMySQLTableIntoDataSet(SBS_PRODUCT_TABLE_NAME, DatabaseConnection, "", "", RecordCount, LastSQLQuery)
         LastSQLCommand = LastSQLQuery

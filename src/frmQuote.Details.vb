@@ -175,7 +175,7 @@ ErrorHandler:  'Error has occured during the execution of this function
 		On Error GoTo ErrorHandler
 
 		' Pending edits are dealt with before the loaded data replaces the screen.
-		CheckForChanges()
+		If Not CheckForChanges() Then Exit Sub
 
 		'Try loading all the data into a DataSet
         CurrentDataSet = LoadMySQLTableIntoDataSet(SBS_QUOTE_TABLE_NAME, DatabaseConnection, "", "", intRecordCount, LastSQLQuery)
@@ -462,7 +462,7 @@ ErrorHandler:  'Error has occured during the execution of this function
         'Setup the screen for search mode
         On Error GoTo ErrorHandler
         ' Pending edits are handled before the fields are cleared and lost.
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         txtQuoteID.Text = ""
         ' Key fields are made editable so the user can type values for the easy search.

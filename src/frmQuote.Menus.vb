@@ -397,7 +397,7 @@ ErrorHandler:
         Else
             ' Called before the mode switch and navigation, while the screen still shows the
             ' current record.
-            Call CheckForChanges()
+            If Not CheckForChanges() Then Exit Sub
             FormMode = SBS_FORM_MODE_BROWSE
 
             If CurrentDataSet.Tables(0).Rows.Count > 0 Then

@@ -200,13 +200,13 @@ ErrorHandler:
     ''' <remarks></remarks>
     Private Sub frmQuote_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
-        ' Uses the older Closing event. e.Cancel is not set in this handler, so the form goes on
-        ' closing once CheckForChanges returns.
+        ' Uses the older Closing event. Cancel in the prompt keeps the form open; otherwise it goes
+        ' on closing once CheckForChanges returns.
         On Error GoTo ErrorHandler
 
         'check whether any data on the form has been changed
         'if so, ask the user if he/she wants to save
-        Call CheckForChanges()
+        e.Cancel = Not CheckForChanges()
         'do nothing more, just returning to the calling sub
         Exit Sub
 

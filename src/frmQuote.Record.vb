@@ -150,7 +150,7 @@ ErrorHandler:
         Dim blnResult As Boolean
 
         'does a quick check just in case
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         ' Set before the row check, so the mode becomes browse even when there is no record to
         ' move to.
@@ -174,24 +174,28 @@ ErrorHandler:
     'Abstract: checks to see if some data on the screen has been changed
     'Called By: various places
     '*************************************************
-    Private Sub CheckForChanges()
+    Private Function CheckForChanges() As Boolean
         On Error GoTo ErrorHandler
+        ' Cancel returns False, so that the caller stops and the edits stay.
+        CheckForChanges = True
+        Dim intAnswer As MsgBoxResult
 
         If HasBeenChanged = True Then
-            If MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", MsgBoxStyle.YesNoCancel, "Content has been changed") = MsgBoxResult.Yes Then
-                ' Only a Yes answer saves. No and Cancel both return without saving, and the
-                ' caller then carries on with its own step. A new record is inserted; any other
-                ' mode is updated.
+            intAnswer = MsgBox("The content of this screen has been changed, do you wish to save first before continuing?", MsgBoxStyle.YesNoCancel, "Content has been changed")
+            If intAnswer = MsgBoxResult.Cancel Then Return False
+            If intAnswer = MsgBoxResult.Yes Then
+                ' Only a Yes answer saves. No returns without saving, and the caller then carries
+                ' on with its own step. A new record is inserted; any other mode is updated.
                 If FormMode = SBS_FORM_MODE_NEW Then SaveQuoteData(True) Else SaveQuoteData(False)
             End If
         End If
 
-        Exit Sub
+        Exit Function
 
 ErrorHandler:
         SBSErrorHandling("frmQuote.vb", "CheckForChanges", Err.Number, Err.Source, Err.Description, "", "")
 
-    End Sub
+    End Function
 
     '*************************************************
     'Name: UnlockOrLockRecord
@@ -235,7 +239,7 @@ ErrorHandler:
 
         ' Runs before the fields are cleared, so unsaved edits to the record on screen can still
         ' be saved.
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         ' Placeholder only. The real ID and creation date appear when the record is reloaded after
         ' saving.
@@ -296,7 +300,7 @@ ErrorHandler:
 
         Dim blnResult As Boolean
 
-        CheckForChanges()
+        If Not CheckForChanges() Then Exit Sub
 
         'reload the data from the cData Table
         CurrentDataSet = LoadMySQLTableIntoDataSet(SBS_QUOTE_TABLE_NAME, DatabaseConnection, "", "", intCounter, LastSQLQuery)
@@ -475,16 +479,19 @@ ErrorHandler:
         If blnInsert Then
             If InsertNewQuoteData(Me) = True Then
                 MsgBox("The record was successfully inserted", MsgBoxStyle.Information, "Successful insertion")
+            Else
+                Exit Sub
             End If
         Else
             If UpdateQuoteData(Me) = True Then
                 MsgBox("The record was successfully updated", MsgBoxStyle.Information, "Successful update")
+            Else
+                Exit Sub
             End If
         End If
 
-        ' These steps run whether or not the insert or update returned True, so the screen always
-        ' reloads from the database afterwards. Only a raised error skips them, by jumping to
-        ' ErrorHandler.
+        ' These steps run once the insert or update returned True, so the screen then reloads
+        ' from the database. A failed save or a raised error skips them, and the edits stay.
         FormMode = SBS_FORM_MODE_BROWSE
         HasBeenChanged = False
         ' HasBeenChanged is cleared above first, so the CheckForChanges call inside the refresh

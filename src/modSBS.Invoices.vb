@@ -193,6 +193,8 @@ ErrorHandler:
                "','" & Format(CDate(frmTarget.dtpInvDueDate.Text), SBS_DEF_MYSQL_DATE_FORMAT) & _
                "','" & CleanUpSQLForMySQL(frmTarget.cboContacts.Text) & "') "
         blnOK = ExecuteMySQLStatement(SQL, frmTarget.DatabaseConnection)
+        ' The form shows the assigned ID from here on, so what follows the save uses it.
+        If blnOK Then frmTarget.txtInvoiceID.Text = strNewProjectID
 
         InsertNewInvoiceData = blnOK
         frmTarget.LastSQLCommand = SQL

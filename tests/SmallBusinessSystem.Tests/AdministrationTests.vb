@@ -51,6 +51,10 @@ Public Class AdministrationTests
             Assert.Equal(SBS_MODULE_QUOTE, dlg.cboModule.Text)
             Assert.True(dlg.txtReportID.ReadOnly And Not dlg.cmdSave.Enabled)
 
+            ' A save that fails (a description longer than its column) leaves the edit unsaved.
+            dlg.txtReportDesc.Text = New String("x"c, 256)
+            dlg.cmdSave.PerformClick()
+            Assert.True(dlg.HasBeenChanged)
             dlg.txtReportDesc.Text = "Quote, long form"
             Assert.True(dlg.cmdSave.Enabled)
             Assert.True(UpdateReportData(dlg))

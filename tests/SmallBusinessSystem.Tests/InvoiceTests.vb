@@ -128,10 +128,20 @@ Public Class InvoiceTests
             Assert.True(frm.HasBeenChanged)
             frm.cboInvoicePaid.Text = "NO"
 
+            ' A save that fails (an ABN longer than its column) keeps the new record with its edits
+            ' and adds no reminder, though a reminder tick is left from an earlier record.
+            frm.chkRemindUser.Checked = True
+            frm.txtABNACNNo.Text = New String("9"c, 101)
+            ClickToolbar(frm.tbbSaveRecord)
+            Assert.Equal(SBS_FORM_MODE_NEW, frm.FormMode)
+            Assert.True(frm.HasBeenChanged)
+            Assert.Equal(0L, Scalar(cn, "SELECT COUNT(*) FROM SYSTEM_EVENTS"))
+            frm.txtABNACNNo.Text = "12 345"
+
             Assert.True(InsertNewInvoiceData(frm))
             Assert.Equal(1L, Scalar(cn, "SELECT COUNT(*) FROM INVOICE WHERE CUSTOMER_NAME = 'Acme [C1]' AND CUST_TYPE = 'COMPANY' AND " & _
                 "INVOICE_STATUS = 'CURRENT' AND INVOICE_PAID = 'NO' AND CONTACT_NAME = 'Smith,Jane [K1]' AND " & _
-                "INVOICE_DUE_DATE = DATE_ADD(INVOICE_DATE, INTERVAL 30 DAY) AND INVOICE_ID NOT IN ('H1')"))
+                "INVOICE_DUE_DATE = DATE_ADD(INVOICE_DATE, INTERVAL 30 DAY) AND INVOICE_ID = '" & frm.txtInvoiceID.Text & "'"))
         Finally
             CloseForm(frm)
         End Try
