@@ -313,13 +313,15 @@ RemoveXtraInfo_Error:
             Exit Sub
         End If
 
-        ' user selected Yes... delete last image if exists
-        If pctNameCard.Tag <> "" Then
+        ' user selected Yes... delete last image if exists. One with the chosen file's name goes
+        ' first, so that the new one can take its place; any other only once the new one is stored.
+        If pctNameCard.Tag <> "" AndAlso UCase(ExtractFileNameWithExtension(pctNameCard.Tag)) = UCase(ExtractFileNameWithExtension(TheOpenFileDialog.FileName)) Then
             ' delete last image
             File.Delete(pctNameCard.Tag)
         End If
 
         If UploadNameCardImages(TheOpenFileDialog.FileName, strStoragePath) = True Then
+            If pctNameCard.Tag <> "" AndAlso pctNameCard.Tag <> strStoragePath Then File.Delete(pctNameCard.Tag)
             Dim SQLQuery As String = "UPDATE COMPANY_CONTACTS SET NAMECARD_PATH = '" & CleanUpSQLForMySQL(strStoragePath, False) & "'" & " WHERE COMPANY_ID = '" & EscapeSQLValue(CompanyID) & "' " & " AND CONTACT_ID = '" & EscapeSQLValue(txtContactID.Text) & "'"
 
             If ExecuteMySQLStatement(SQLQuery, DatabaseConnection, "") Then

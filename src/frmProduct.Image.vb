@@ -63,8 +63,10 @@ Partial Public Class frmProduct
                 System.Windows.Forms.Application.DoEvents()
             End If
         Else
-            ' yes clicked - remove the previous image file stored in tag
-            If picProdImage.Tag <> "" Then
+            ' yes clicked - remove the previous image file stored in tag. One with the chosen
+            ' file's name goes first, so that the new one can take its place; any other only once
+            ' the new one is stored.
+            If picProdImage.Tag <> "" AndAlso UCase(ExtractFileNameWithExtension(picProdImage.Tag)) = UCase(ExtractFileNameWithExtension(openFileImage.FileName)) Then
                 ' The previous image was disposed before the preview, so its stored file is no
                 ' longer held open.
                 System.IO.File.Delete(picProdImage.Tag)
@@ -72,6 +74,7 @@ Partial Public Class frmProduct
 
             ' store a new image and store the stated path to the database
             If UploadProductImages(openFileImage.FileName, strStoragePath) Then
+                If picProdImage.Tag <> "" AndAlso picProdImage.Tag <> strStoragePath Then System.IO.File.Delete(picProdImage.Tag)
                 strDBQuery = "UPDATE PRODUCT SET IMAGE_PATH = '" & CleanUpSQLForMySQL(strStoragePath, False) _
                     & "' WHERE PRODUCT_ID = '" & CleanUpSQLForMySQL(txtProductID.Text, False) & "' "
                 If ExecuteMySQLStatement(strDBQuery, DatabaseConnection, "") Then
